@@ -14,22 +14,22 @@ Partial Public Class MainForm
         AddHandler e.Control.KeyPress, AddressOf tasto_KeyPress
     End Sub
 
-    Private Sub inizio_Click(sender As Object, e As EventArgs) Handles inizio.Click
+    Friend Sub inizio_Click(sender As Object, e As EventArgs) Handles inizio.Click
         memorizza("inizio", "click")
         entrata.ritorno()
     End Sub
 
-    Private Sub ok_MouseDown(sender As Object, e As MouseEventArgs) Handles ok.MouseDown
+    Friend Sub ok_MouseDown(sender As Object, e As MouseEventArgs) Handles ok.MouseDown
         memorizza("ok", "mousedown")
         entrata.ritorno()
     End Sub
 
-    Private Sub p_MouseDown(sender As Object, e As MouseEventArgs) Handles p.MouseDown
+    Friend Sub p_MouseDown(sender As Object, e As MouseEventArgs) Handles p.MouseDown
         memorizza("p", "mousedown", If(e.Button = MouseButtons.Right, 2, 1), e.X, e.Y)
         entrata.ritorno()
     End Sub
 
-    Private Sub rit_Click(sender As Object, e As EventArgs) Handles rit.Click
+    Friend Sub rit_Click(sender As Object, e As EventArgs) Handles rit.Click
         scarica_tutto()
         n_intervento = 0
         entrata.comincia()

@@ -11,3 +11,22 @@ Partial Module ScreenPreparer
         entrata.ritorno()
     End Sub
 End Module
+
+Partial Module ScreenPreparer
+    ''' <summary>Lays out a screen that is not a lesson: its text, Continue and Return shown or not.</summary>
+    Sub apri_schermata(ByVal testo As String, ByVal continua As Boolean, ByVal ritorno_visibile As Boolean)
+        scarica_tutto()
+        p_schermo()
+        MainForm.conta_es.Text = ""
+        MainForm.rit.Visible = ritorno_visibile
+        p_cons8(testo, 100, 14, 12, 1, True, "", 1)
+        MainForm.inizio.Visible = continua
+        If continua Then p_inizio(2, True)
+    End Sub
+
+    ''' <summary>Opens the screen or lesson of the given code.</summary>
+    Sub apri(ByVal codice As Integer)
+        n_intervento = codice
+        entrata.comincia()
+    End Sub
+End Module

@@ -1,0 +1,52 @@
+''' <summary>
+''' Drives the program as the pupil does: the main form loaded once, screens opened by their
+''' code through comincia, and presses and keys sent through the form's own handlers.
+''' </summary>
+Module Programma
+    Private caricato As Boolean
+
+    Function form() As MainForm
+        Dim f As MainForm = My.MyProject.Forms.MainForm
+        If Not caricato Then
+            caricato = True
+            entrata.inizializza()
+            entrata.partenza()
+        End If
+        Return f
+    End Function
+
+    Sub apri(ByVal codice As Integer)
+        form()
+        entrata.n_intervento = codice
+        entrata.comincia()
+    End Sub
+
+    Sub continua()
+        form().inizio_Click(form().inizio, EventArgs.Empty)
+    End Sub
+
+    Sub premi(ByVal c As Control)
+        form().membro_MouseDown(c, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+    End Sub
+
+    Sub premi_ok()
+        form().ok_MouseDown(form().ok, New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
+    End Sub
+
+    Sub clic_foglio(ByVal x As Integer, ByVal y As Integer)
+        form().p_MouseDown(form().p, New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
+    End Sub
+
+    ''' <summary>Types the text key by key (key down, then the character), as the keyboard does.</summary>
+    Sub scrivi(ByVal testo As String, Optional ByVal dove As Control = Nothing)
+        For Each ch As Char In testo
+            Dim codice As Keys = If(ch = vbCr, Keys.Enter, If(ch = " "c, Keys.Space, CType(AscW(Char.ToUpper(ch)), Keys)))
+            form().tasto_KeyDown(dove, New KeyEventArgs(codice))
+            form().tasto_KeyPress(dove, New KeyPressEventArgs(ch))
+        Next
+    End Sub
+
+    Sub tasto(ByVal codice As Keys)
+        form().tasto_KeyDown(Nothing, New KeyEventArgs(codice))
+    End Sub
+End Module
