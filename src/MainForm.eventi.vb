@@ -48,6 +48,11 @@ Partial Public Class MainForm
     ' Keys, in the lessons' boxes, on OK, and on the form while KeyPreview is on: a key down has
     ' kind "keydown" and its key code, a typed character kind "keypress" and the character.
     Friend Sub tasto_KeyDown(sender As Object, e As KeyEventArgs)
+        ' Mono does not click a focused button on Enter; Continue is pressed with Enter too.
+        If sender Is inizio AndAlso e.KeyCode = Keys.Enter Then
+            inizio_Click(inizio, e)
+            Exit Sub
+        End If
         Dim nome As String = ""
         Dim i As Integer = indice(sender, nome)
         memorizza("tasto", "keydown", i, , , CInt(e.KeyCode), , nome)
