@@ -22,6 +22,6 @@ Public Module prep_testo
         spieg_segmento_ok = "Click the start and then the end of the segment, from left to right, then press 'OK'. Press the Spacebar to start again."
         spieg_spost_im = "Drag each chosen picture inside the red set, then press 'Enter'."
         spieg_trasl_pol_reg_ret_ok = "Move the figure with the arrow keys, one square at a time, then press 'Enter'."
-        spieg_rotaz_pol_reg_ret_ok = "Turn the figure with the left and right arrow keys, then press 'Enter'."
+        spieg_rotaz_pol_reg_ret_ok = "Turn the figure with the arrow keys: the right arrow turns it clockwise, the left arrow counterclockwise, a few degrees at each press; then press 'Enter'."
     End Sub
 End Module
