@@ -17,7 +17,7 @@ Partial Module ScreenPreparer
     Sub apri_schermata(ByVal testo As String, ByVal continua As Boolean, ByVal ritorno_visibile As Boolean)
         scarica_tutto()
         p_schermo()
-        MainForm.conta_es.Text = ""
+        MainForm.conta_es.Visible = False
         MainForm.rit.Visible = ritorno_visibile
         p_cons8(testo, 100, 14, 12, 1, True, "", 1)
         MainForm.inizio.Visible = continua

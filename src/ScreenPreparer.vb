@@ -18,6 +18,7 @@ Partial Public Module ScreenPreparer
             .p.SendToBack()
             .ok.Visible = False
             .curs.Visible = False
+            .conta_es.Visible = True
             .rit.Visible = True
         End With
     End Sub

@@ -12,8 +12,15 @@ Public Module prep_rtbox
               Optional ByVal fine_tag As Object = "")
         If rtb Is Nothing Then rtb = nuovi(Of RichTextBox)(1, "rtb")
         Dim t As String = CStr(inizio_tag)
-        ' The problem texts are not in the sources: a placeholder stands for them.
-        If t.StartsWith("probl_") Then t = "(The text of problem " & t.Substring(6) & " is missing.)"
+        ' The problem texts are in problemi.txt beside the program: the lines between the line
+        ' inizio_tag and the line fine_tag. Without the file or the tag, a placeholder.
+        If t.StartsWith("probl_") Then
+            Dim f As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "problemi.txt")
+            Dim r As String() = If(IO.File.Exists(f), IO.File.ReadAllLines(f), New String() {})
+            Dim a As Integer = Array.IndexOf(r, t)
+            Dim b As Integer = If(a < 0, -1, Array.IndexOf(r, CStr(fine_tag), a + 1))
+            t = If(b > a, String.Join(vbCrLf, r, a + 1, b - a - 1), "(The text of problem " & t.Substring(6) & " is missing.)")
+        End If
         membro(rtb(1), x, y, w, h, t, New Font("arial", SF(12), FontStyle.Bold), Color.Black, If(sfondo, Color.White))
     End Sub
 

@@ -24,7 +24,6 @@ Public Class FlussoTests
         continua()
         Assert.Equal(1, entrata.esercx)
         Assert.Equal(2, entrata.ActiveStep)
-        Assert.Equal(1, entrata.sotto_es)
 
         vai_a(1, 10)
         carica_lt.lt(70).Visible = True

@@ -1,16 +1,15 @@
 ''' <summary>
-''' Drives the program as the pupil does: the main form loaded once, screens opened by their
+''' Drives the program as the pupil does: the main form shown once (it loads the controls), screens opened by their
 ''' code through comincia, and presses and keys sent through the form's own handlers.
 ''' </summary>
 Module Programma
     Private caricato As Boolean
 
     Function form() As MainForm
-        Dim f As MainForm = My.MyProject.Forms.MainForm
+        Dim f As MainForm = MathExercises.My.MyProject.Forms.MainForm
         If Not caricato Then
             caricato = True
-            entrata.inizializza()
-            entrata.partenza()
+            f.Show()
         End If
         Return f
     End Function
