@@ -20,7 +20,21 @@ Partial Public Class MainForm
     End Sub
 
     Friend Sub ok_MouseDown(sender As Object, e As MouseEventArgs) Handles ok.MouseDown
+        ok_dal_mouse = True
         memorizza("ok", "mousedown")
+        entrata.ritorno()
+    End Sub
+
+    ' Enter or Space on a focused OK clicks it with no MouseDown: kind "click". The click that
+    ' follows a MouseDown has been reported already.
+    Private ok_dal_mouse As Boolean
+
+    Friend Sub ok_Click(sender As Object, e As EventArgs) Handles ok.Click
+        If ok_dal_mouse Then
+            ok_dal_mouse = False
+            Exit Sub
+        End If
+        memorizza("ok", "click")
         entrata.ritorno()
     End Sub
 
@@ -48,11 +62,6 @@ Partial Public Class MainForm
     ' Keys, in the lessons' boxes, on OK, and on the form while KeyPreview is on: a key down has
     ' kind "keydown" and its key code, a typed character kind "keypress" and the character.
     Friend Sub tasto_KeyDown(sender As Object, e As KeyEventArgs)
-        ' Mono does not click a focused button on Enter; Continue is pressed with Enter too.
-        If sender Is inizio AndAlso e.KeyCode = Keys.Enter Then
-            inizio_Click(inizio, e)
-            Exit Sub
-        End If
         Dim nome As String = ""
         Dim i As Integer = indice(sender, nome)
         memorizza("tasto", "keydown", i, , , CInt(e.KeyCode), , nome)
