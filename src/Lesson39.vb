@@ -141,7 +141,7 @@ Module Lesson39
     ''' the bottom-left corner, at (20, 250) on the sheet.
     ''' </summary>
     Private Sub griglia()
-        p_foglio_dis_6(280, 560, 0, 110, Color.White, True)
+        p_foglio_dis_6(280, 580, 0, 110, Color.White, True)
         MainForm.p.Refresh()
         p_reticolo4_bmp(20, 250, 30, 30, 8, 18, Color.Black, Brushes.Blue, 8, 1)
         p_linea_spezz_2({20, 560}, {250, 250}, Color.Black, 3)
