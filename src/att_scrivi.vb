@@ -34,6 +34,7 @@ Partial Public Module attiva_scrivi
         senza_maiuscole = maiuscole : con_spazi = spazi : colora = segna : cliccare = False
         corrente = 0 : scritto = ""
         sotto_es = 2
+        MainForm.inizio.Enabled = False
         mostra()
     End Sub
 
@@ -200,6 +201,7 @@ Partial Public Module attiva_scrivi
         fatte.Clear()
         cliccare = True
         sotto_es = 2
+        MainForm.inizio.Enabled = False
     End Sub
 End Module
 
