@@ -14,7 +14,7 @@ Public Module prep_testo
         spieg_scrivi_tab_mezzo_t_6 = "Type the missing value in place of the dots, then press 'Enter'. Every typing error is recorded."
         spieg_scrivi_etich_mezzo_t = "Complete the answer by typing the right characters, then press 'Enter'. Every typing error is recorded."
         spieg_operaz = "Type the digits one at a time in the square shown by the red cursor: it moves on by itself. Write results from the units leftwards; keep carries and borrows in mind, do not write them. When the cursor stops on an empty place, type a dash (-). To put the decimal point, press '.' when the cursor is on the digit before it. Every typing error is recorded."
-        spieg_abaco = "Click a rod to add a bead, right-click it to take one away (at most 9 beads on a rod). When the abacus shows the number, press 'Enter' (or 'OK')."
+        spieg_abaco = "Click a rod to add a bead, right-click it to take one away (at most 9 beads on a rod). When the abacus shows the number, press 'Enter'."
         spieg_ass = "Click a card in the left column, then the card in the right column that goes with it."
         spieg_cerchi_sett = "Click the slices of the circles to colour them, click again to clear one. Press 'OK' or 'Enter' when done."
         spieg_ingr_rettangolo_ok = "Use the arrow keys: right and left add or take away a column, down and up add or take away a row. Then press 'Enter'."
