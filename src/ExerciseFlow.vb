@@ -260,7 +260,7 @@ Module ExerciseFlow
                     ' Card 1 is the worked example, so answers start at card 2; t_np and t_ns must
                     ' have the same length, nine here.
                     Dim t_np = {2, 3, 4, 5, 6, 7, 8, 9, 10}
-                    Dim t_ns = {"one hundred thirty‑two thousand", "three hundred thousand", "four hundred ten thousand", "seven million", "one million two hundred thousand", "two million two hundred thousand", "six million three hundred thousand", "three million four hundred thousand", "six million five hundred one thousand"}
+                    Dim t_ns = {"one hundred thirty-two thousand", "three hundred thousand", "four hundred ten thousand", "seven million", "one million two hundred thousand", "two million two hundred thousand", "six million three hundred thousand", "three million four hundred thousand", "six million five hundred one thousand"}
                     att_scrivi_tab_t_3(t_ns, t_np, Cards, True)
                 End If
             ElseIf s > 1 Then

@@ -242,7 +242,7 @@ Module ExerciseFlow2
                                 p_t2_7(h_tx, v_tx, d_tx, x_tx, clr_tx, st_tx, sc)
 
                                 'TIPO_13
-                                h_tx = {100} : v_tx = {20} : d_tx = {1, 1, 1} : x_tx = {260, 400, 520}
+                                h_tx = {100} : v_tx = {20} : d_tx = {1, 1, 1} : x_tx = {230, 400, 520}
                                 Dim elenc(2) As Object, clrc As Color() = {Color.LightCyan}
                                 elenc(0) = "Data" : elenc(1) = "Operations" : elenc(2) = "Answer" : sc = 10
                                 p_l2_7(v_tx, h_tx, d_tx, x_tx, elenc, sc, clrc)

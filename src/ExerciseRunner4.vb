@@ -143,7 +143,7 @@ Module ExerciseRunner4
                     Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
                     Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
                     If Ultimae = "inizio" Then
-                        p_cons8("Write the number in digits, separating the thousands with a decimal point as in the example.", 90, 18, 12, 6, True,
+                        p_cons8("Write the number in digits, separating the thousands with a comma as in the example.", 90, 18, 12, 6, True,
                         spieg_scrivi, 1)
                         ' This list has eight lines, which matches the count of 8 passed to
                         ' calc_posx and calc_posy.
@@ -180,7 +180,7 @@ Module ExerciseRunner4
                             New System.Drawing.Color() {Color.Black},
                             New System.Drawing.Font() {New System.Drawing.Font("Arial", 16 * FontScale, FontStyle.Bold)})
                         Dim ias_ltt() As Integer = {2, 3, 4, 5, 6, 7, 8}
-                        Dim ias_tt() As String = {"thirty‑six thousand", "four hundred thirty‑six thousand", "three hundred two thousand", "four million two hundred thousand", "four million twenty thousand", "one hundred twenty‑four thousand", "seven million two hundred thirty thousand"}
+                        Dim ias_tt() As String = {"thirty-six thousand", "four hundred thirty-six thousand", "three hundred two thousand", "four million two hundred thousand", "four million twenty thousand", "one hundred twenty-four thousand", "seven million two hundred thirty thousand"}
                         att_scrivi_tab_t_3(ias_tt, ias_ltt, Cards, True)
                     End If
                 Case Is > 1

@@ -155,9 +155,12 @@ Partial Public Module attiva_disegno
     End Sub
 
     ' Takes the focus off the buttons, so that Enter reaches the form as a key instead of
-    ' pressing the focused button.
+    ' pressing the focused button (under Mono Continue keeps the focus until it is disabled and
+    ' the form takes it); Continue comes back with the right answer.
     Friend Sub via_fuoco()
+        MainForm.inizio.Enabled = False
         MainForm.ActiveControl = Nothing
+        MainForm.Focus()
     End Sub
 
     ' True when the last event is the Enter key going down.
