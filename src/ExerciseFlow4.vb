@@ -132,7 +132,7 @@ Module ExerciseFlow4
                 mem01 = memorizza(, , , , , , , , , , , True)
                 If mem01 = "inizio" Then
                     Dim sq_scrivi_t As Object
-                    sq_scrivi_t = "Write the first operation without the result in the white card and then press 'Enter' (first calculate the stickers in the first album)."
+                    sq_scrivi_t = "Write the first operation without the result in the white card and then press 'Enter'."
                     p_cons1(sq_scrivi_t)
                     Dim eti_op As Object
                     ' Only the written order is listed, with and without "=", because division and

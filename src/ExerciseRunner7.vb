@@ -23,7 +23,7 @@ Module ExerciseRunner7
 
                                 p_t(New Integer() {28}, New Integer() {320, 320, 320, 550}, New Object() {"Flooring cost per square metre = ", "Length of the gymnasium = ", "Width of the gymnasium = ", "The cost of the gymnasium floor will be ....... euros."}, New Integer() {1, 1, 1, 1}, New Integer() {250, 280, 310, 540}, New Color() {Color.Yellow}, New Color() {Color.Black}, New Font() {New Font("arial", 12 * FontScale, FontStyle.Bold)})
                                 p_t2_7(New Integer() {250}, New Integer() {30}, New Integer() {1, 1}, New Integer() {419, 454}, New Color() {Color.White}, New String() {"", ""}, 14)
-                                p_l2_7(New Integer() {20}, New Integer() {100}, New Integer() {1, 1, 1}, New Integer() {260, 400, 520}, New String() {"Data", "Operations", "Answer"}, 10, New Color() {Color.LightCyan})
+                                p_l2_7(New Integer() {20}, New Integer() {100}, New Integer() {1, 1, 1}, New Integer() {230, 400, 520}, New String() {"Data", "Operations", "Answer"}, 10, New Color() {Color.LightCyan})
                                 att_niente()
                         End Select
 
@@ -308,10 +308,10 @@ Module ExerciseRunner7
                                 p_cons3("Complete the card with the answer.", "", 3)
                                 ' The area 609 goes into card 4, the answer card, with its unit
                                 ' after it.
-                                att_scrivi_etich_mezzo_t("609", Cards(4), " cmq.", 7, True)
+                                att_scrivi_etich_mezzo_t("609", Cards(4), " cm².", 7, True)
                         End Select
 
-                    Case > 1 : att_scrivi_etich_mezzo_t("609", Cards(4), " cmq.", 7, True)
+                    Case > 1 : att_scrivi_etich_mezzo_t("609", Cards(4), " cm².", 7, True)
                 End Select
 
             Case 7

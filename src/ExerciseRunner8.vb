@@ -11,7 +11,7 @@ Module ExerciseRunner8
                             Case "inizio"
                                 p_cons8("Solve this problem using three operations. Press 'Continue' to begin.", 90, 14, 12, 9, True, "", 3)
                                 p_rtb(120, 560, 0, 90, Color.Yellow, "probl_41", "f.i.n.e.41") 'testo problema
-                                p_t({28}, {350, 350, 300, 300, 550}, {"Length of the longer side of the field = ", "Length of the shorter side of the field (as a fraction) = ", "Cost of a large classroom = ", "Cost of a small classroom = ", "The area of the field is ....... m²."}, {1, 1, 1, 1, 1}, {250, 280, 310, 340, 540}, {Color.Yellow}, {Color.Black}, {New Font("arial", (12 * FontScale), FontStyle.Bold)}) 'riquadri dati
+                                p_t({28}, {350, 520, 300, 300, 550}, {"Length of the longer side of the field = ", "Length of the shorter side of the field (as a fraction) = ", "Cost of a large classroom = ", "Cost of a small classroom = ", "The area of the field is ....... m²."}, {1, 1, 1, 1, 1}, {250, 280, 310, 340, 540}, {Color.Yellow}, {Color.Black}, {New Font("arial", (12 * FontScale), FontStyle.Bold)}) 'riquadri dati
                                 ' p_t creates five cards. This exercise enters data into cards 1
                                 ' and 2 (step 2) and writes the answer into card 5 (step 9), so
                                 ' cards 3 and 4 stay hidden.

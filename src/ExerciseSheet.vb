@@ -15,7 +15,7 @@ Module ExerciseSheet
                         p_cons8("Solve this problem using three operations. Press 'Continue' to begin.")
 
                         prep_rtbox.p_rtb(, 560, , 90, Color.Yellow, "probl_35", "f.i.n.e.35")
-                        prep_tx.p_t({28}, {350, 350, 350, 350, 550, 550}, {"Cost of the bicycle = ", "Fraction of the amount of money owned = ",
+                        prep_tx.p_t({28}, {350, 450, 350, 350, 550, 550}, {"Cost of the bicycle = ", "Fraction of the amount of money owned = ",
                                             "Pages in the sticker album = ", "Paolo's stickers = ", "Luca has ....... euros.",
                                             "He still needs ....... euros to be able to buy the bicycle."},
                                             {1, 1, 1, 1, 1, 1}, {250, 280, 310, 340, 540, 570}, {Color.Yellow}, {Color.Black},

@@ -17,7 +17,7 @@ Module IntegerExercises
                         ' does not rebuild it.
                         If stato = "inizio" Then
                             '....................... Passaggio 1
-                            prep_cons.p_cons8("Divisions with a decimal divisor cannot be solved directly. You must first apply the invariant property of division to remove the decimal point from the divisor. Press 'Next' before you begin and follow the instructions that will appear on this panel.", 130, 14, 12, 2, True, "", 1)
+                            prep_cons.p_cons8("Divisions with a decimal divisor cannot be solved directly. You must first apply the invariant property of division to remove the decimal point from the divisor. Press 'Continue' before you begin and follow the instructions that will appear on this panel.", 130, 14, 12, 2, True, "", 1)
 
                             '....................... Passaggio 2
                             p_operaz(20, 160, 40, 40, 13, 10, {"7", "6.", "3", "5", ":", "1.", "2", "="}, {2, 3, 4, 5, 6, 7, 8, 9}, {2, 2, 2, 2, 2, 2, 2, 2}, {2, 3, 4}, {5, 7, 9}, {2, 2, 2}, 20, 0)

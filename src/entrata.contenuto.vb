@@ -67,7 +67,7 @@ Partial Module entrata
         contenuto(51) = "Fractions - Apply fractional calculations to length measurements."
         contenuto(52) = "Multiples - Identify the divisors of a number."
         contenuto(53) = "Operations - Perform divisions with a decimal number in the dividend."
-        contenuto(54) = "Operations - Perform multiplications with a decimal number in the divisor."
+        contenuto(54) = "Operations - Perform divisions with a decimal number in the divisor."
         contenuto(55) = "Flowcharts - Understand important graphic conventions for drawing flowcharts."
         contenuto(56) = "Word problems - Solve two‑step problems related to the area of a rectangle."
         contenuto(57) = "Word problems - Solve two‑step problems related to the area of a rectangle."
