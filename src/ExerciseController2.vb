@@ -232,12 +232,12 @@ Module ExerciseController2
                     prep_la.p_l1_11(alt_l, lungh_l, txt_l, posx_l, posy_l, form_r, dist_r, largh_r, col_r, col_ss_r)
 
                     Dim risp1, risp2, risp3, risp4, risp5, risp6, alt_p, lungh_p, posx_p, posy_p, font_p, txt_p As Object
-                    risp1 = "It cannot be determined"
-                    risp2 = "Paolo"
-                    risp3 = "Piero"
-                    risp4 = "A square cardboard with the same size as Paolo's"
-                    risp5 = "A square cardboard of unspecified size"
-                    risp6 = "A rectangular cardboard with the same size as Paolo's"
+                    risp1 = "A square with sides of 1 meter"
+                    risp2 = "A square with sides of 1 decimeter"
+                    risp3 = "A square with sides of 1 centimeter"
+                    risp4 = "The meter"
+                    risp5 = "The square meter"
+                    risp6 = "The liter"
 
                     lungh_p = New Integer() {180}
                     alt_p = New Integer() {40}

@@ -107,10 +107,10 @@ Module ExerciseModule4
                         Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
                             Case "inizio"
                                 prep_cons.p_cons3("Do the operation on the grid (read the explanations beside it).", prep_testo.spieg_operaz, 1)
-                                ' The decimal mark rides on the units cell ("2.", "0,") so units
+                                ' The decimal mark rides on the units cell ("2.", "0.") so units
                                 ' sit in column 3 above units and tenths in column 4 align. Row 2
                                 ' holds the minuend and the sign, row 3 the subtrahend and "=".
-                                Dim t1 As Object = {"2.", "2", "-", "0,", "4", "="}
+                                Dim t1 As Object = {"2.", "2", "-", "0.", "4", "="}
                                 Dim t2 As Object = {2, 3, 4, 2, 3, 4}
                                 Dim t3 As Object = {2, 2, 2, 3, 3, 3}
                                 Dim mu As Object = {2}
@@ -370,7 +370,7 @@ Module ExerciseModule4
                         Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
                             Case "inizio"
                                 prep_cons.p_cons3("Write the second operation in the second white box without the result and then press 'Enter'.", "", 3)
-                                Dim st As Object = {"750x34", "34x750="}
+                                Dim st As Object = {"750x34", "750x34=", "34x750", "34x750="}
                                 attiva_scrivi.att_scrivi_etich_mult_t2_3(st, 2, True)
                         End Select
                     Case > 1

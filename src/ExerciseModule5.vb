@@ -300,7 +300,7 @@ Module ExerciseModule5
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                p_cons1("Write the first operation without the result on the white card and then press 'Enter' (first calculate the stickers of the first album).")
+                                p_cons1("Write the first operation without the result on the white card and then press 'Enter'.")
                                 attiva_scrivi.att_scrivi_etich_mult_t2_2({"24500-8200", "24500-8200="}, 1)
 
                         End Select
@@ -375,7 +375,7 @@ Module ExerciseModule5
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
-                                p_cons3("Esegui l'operazione sul quadrettato (leggi le spiegazioni a fianco).", prep_testo.spieg_operaz, 1)
+                                p_cons3("Do the operation on the grid (read the explanations beside it).", prep_testo.spieg_operaz, 1)
                                 ' The digits are right-aligned on column 7: 16300 on row 2 and 16
                                 ' on row 3.
                                 Dim op = {"1", "6", "3", "0", "0", "x", "1", "6", "="}

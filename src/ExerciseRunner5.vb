@@ -389,7 +389,7 @@ Module ExerciseRunner5
 
                                 ' A 6 x 7 grid: the four addends sit in rows 2 to 5, columns 3 to
                                 ' 5, leaving row 6 for the sum.
-                                prep_operaz.p_operaz(310, 330, 30, 30, 6, 7, New String() {"4.", "5", "+", "4,", "5", "+", "3,", "8", "+", "3,", "8", "="},
+                                prep_operaz.p_operaz(310, 330, 30, 30, 6, 7, New String() {"4.", "5", "+", "4.", "5", "+", "3.", "8", "+", "3.", "8", "="},
                          {3, 4, 5, 3, 4, 5, 3, 4, 5, 3, 4, 5}, {2, 2, 2, 3, 3, 3, 4, 4, 4, 5, 5, 5},
                         New Integer() {2}, New Integer() {6}, New Integer() {3}, 14, 1)
 
@@ -465,7 +465,7 @@ Module ExerciseRunner5
                                 prep_cons.p_cons3(rt, msg, 1)
 
                                 ' A 6 x 5 grid for 16.6 - 1.2, with the subtrahend in row 3.
-                                prep_operaz.p_operaz(310, 340, 30, 30, 6, 5, New String() {"1", "6,", "6", "-", "1,", "2", "="},
+                                prep_operaz.p_operaz(310, 340, 30, 30, 6, 5, New String() {"1", "6.", "6", "-", "1.", "2", "="},
                          New Integer() {2, 3, 4, 5, 3, 4, 5}, New Integer() {2, 2, 2, 2, 3, 3, 3},
                         New Integer() {2}, New Integer() {4}, New Integer() {4}, 14, 1)
 

@@ -9,10 +9,11 @@ Public Module prep_tx
         caselle(Cards, h, w, testi, x, y, sfondo, col_testo, fonts)
     End Sub
 
-    ''' <summary>Boxes in t6_t, as p_t.</summary>
+    ''' <summary>Boxes in t6_t, as p_t; the first stays on top (the exponent "2" laid over the unit box's corner).</summary>
     Sub p_t6(ByVal h As Object, ByVal w As Object, ByVal testi As Object, ByVal x As Object, ByVal y As Object, ByVal sfondo As Object,
              ByVal col_testo As Object, ByVal fonts As Object)
         caselle(t6_t, h, w, testi, x, y, sfondo, col_testo, fonts)
+        t6_t(ultimo_primo(t6_t)).BringToFront()
     End Sub
 
     ''' <summary>Boxes in t7_t, as p_t.</summary>
