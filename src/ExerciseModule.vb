@@ -690,7 +690,7 @@ Module ExerciseModule
                             scarica_es()
                             'scrittura di una spiegazione
                             Dim a1, a2
-                            a1 = "By placing the dot on the last digit of a whole number, it becomes 10 times smaller, that is, it is divided by 10." & """" & "Therefore, perform the following divisions by 10."
+                            a1 = "By placing the dot on the last digit of a whole number, it becomes 10 times smaller, that is, it is divided by 10." & vbCr & "Therefore, perform the following divisions by 10."
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 12, 10, 3, True, a2, 1)
 

@@ -297,7 +297,7 @@ Module TriangleExerciseRunner
                             spy = {40}
                             wd = {130} 'larghezza
                             sx = {400}
-                            p_t(spy, spx, {"Triangolo "}, wd, sx, cls_back, cls, sty_s) 'put text triangle
+                            p_t(spy, spx, {"Triangle "}, wd, sx, cls_back, cls, sty_s) 'put text triangle
 
 
                             Dim _list_txt(0)
@@ -477,7 +477,7 @@ Module TriangleExerciseRunner
                             scarica_es()
 
 
-                            txt_testo41 = "Observe the length of the sides of this triangle. What type of triangle is it? Choose the correct answer."
+                            txt_testo41 = "Observe the angles of this triangle. What type of triangle is it? Choose the correct answer."
                             txt_em1 = ""
                             'crea blocchetto di testo
                             p_cons8(txt_testo41, 80, 14, 10, 2, True, txt_em1, 2)
