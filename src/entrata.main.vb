@@ -1,3 +1,4 @@
+' Sub Main, and GetSystemMetrics: a stand-in for the Windows API of that name (Mono has none).
 Partial Module entrata
     ''' <summary>
     ''' Start of the program: the main form loads the controls and opens the first screen.
