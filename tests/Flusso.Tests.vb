@@ -40,11 +40,4 @@ Public Class FlussoTests
         Assert.Contains("Lesson 26 finished", form().porta_cons.Text)
     End Sub
 
-    Private Sub vai_a(ByVal es As Integer, ByVal passo As Integer)
-        entrata.esercx = es
-        entrata.ActiveStep = passo
-        entrata.sotto_es = 1
-        flusso.memorizza("inizio")
-        entrata.ritorno()
-    End Sub
 End Class

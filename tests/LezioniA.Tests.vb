@@ -4,17 +4,6 @@
 ''' moves on.
 ''' </summary>
 Public Class LezioniATests
-    ' The wrong answer adds one error and leaves the step where it was, still waiting (sotto_es 2).
-    Private Sub sbaglia(ByVal risposta As Action)
-        Dim es As Integer = entrata.esercx, passo As Integer = entrata.ActiveStep, e0 As Integer = entrata.errori
-        Assert.Equal(2, entrata.sotto_es)
-        risposta()
-        Assert.Equal(e0 + 1, entrata.errori)
-        Assert.Equal(es, entrata.esercx)
-        Assert.Equal(passo, entrata.ActiveStep)
-        Assert.Equal(2, entrata.sotto_es)
-    End Sub
-
     ' A typed step (after the opening explanation when there is one): "x" is refused, the right
     ' answer completes it, and Continue leads to exercise es, step passo.
     Private Sub scritto(ByVal codice As Integer, ByVal spiegazione As Boolean, ByVal giusta As String,

@@ -4,17 +4,6 @@
 ''' moves on.
 ''' </summary>
 Public Class LezioniCTests
-    ' The wrong answer adds one error and leaves the step where it was, still waiting (sotto_es 2).
-    Private Sub sbaglia(ByVal risposta As Action)
-        Dim es As Integer = entrata.esercx, passo As Integer = entrata.ActiveStep, e0 As Integer = entrata.errori
-        Assert.Equal(2, entrata.sotto_es)
-        risposta()
-        Assert.Equal(e0 + 1, entrata.errori)
-        Assert.Equal(es, entrata.esercx)
-        Assert.Equal(passo, entrata.ActiveStep)
-        Assert.Equal(2, entrata.sotto_es)
-    End Sub
-
     ' The data of a word problem, typed card by card after the opening explanation (step 2).
     Private Sub dati(ByVal codice As Integer, ByVal righe As String)
         apri(codice)

@@ -4,17 +4,6 @@
 ''' moves on.
 ''' </summary>
 Public Class LezioniDTests
-    ' The wrong answer adds one error and leaves the step where it was, still waiting (sotto_es 2).
-    Private Sub sbaglia(ByVal risposta As Action)
-        Dim es As Integer = entrata.esercx, passo As Integer = entrata.ActiveStep, e0 As Integer = entrata.errori
-        Assert.Equal(2, entrata.sotto_es)
-        risposta()
-        Assert.Equal(e0 + 1, entrata.errori)
-        Assert.Equal(es, entrata.esercx)
-        Assert.Equal(passo, entrata.ActiveStep)
-        Assert.Equal(2, entrata.sotto_es)
-    End Sub
-
     ' After the opening explanation (step 1) the pupil types the step-2 answer; Continue gives step 3.
     Private Sub dopo_spiegazione(ByVal codice As Integer, ByVal giusta As String)
         apri(codice)
@@ -71,9 +60,7 @@ Public Class LezioniDTests
         continua()
         Assert.Equal(2, entrata.ActiveStep)
 
-        entrata.esercx = 4 : entrata.ActiveStep = 1 : entrata.sotto_es = 1
-        flusso.memorizza("inizio")
-        entrata.ritorno()
+        vai_a(4, 1)
         Dim terzo As Integer = CInt(160 * entrata.rs)
         Dim segmento = Sub(lung As Integer)
                            clic_foglio(50, 200)

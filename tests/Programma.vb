@@ -20,6 +20,26 @@ Module Programma
         entrata.comincia()
     End Sub
 
+    ''' <summary>Opens step passo of exercise es of the lesson shown, as fine does.</summary>
+    Sub vai_a(ByVal es As Integer, ByVal passo As Integer)
+        entrata.esercx = es
+        entrata.ActiveStep = passo
+        entrata.sotto_es = 1
+        flusso.memorizza("inizio")
+        entrata.ritorno()
+    End Sub
+
+    ''' <summary>A wrong answer: one more error, and the step stays where it was, still waiting.</summary>
+    Sub sbaglia(ByVal risposta As Action)
+        Dim es As Integer = entrata.esercx, passo As Integer = entrata.ActiveStep, e0 As Integer = entrata.errori
+        Assert.Equal(2, entrata.sotto_es)
+        risposta()
+        Assert.Equal(e0 + 1, entrata.errori)
+        Assert.Equal(es, entrata.esercx)
+        Assert.Equal(passo, entrata.ActiveStep)
+        Assert.Equal(2, entrata.sotto_es)
+    End Sub
+
     Sub continua()
         form().inizio_Click(form().inizio, EventArgs.Empty)
     End Sub
