@@ -202,7 +202,7 @@ Public Module carica_t8_t
 End Module
 
 Public Module carica_mag_imm_picturebox
-    ' The picture store. The pictures the lessons use are blank placeholders: the art is missing.
+    ' The picture store. The pictures the lessons use are blank framed placeholders: the art is missing.
     Public mag_imm_picturebox() As PictureBox
     Private ReadOnly numeri As Integer() = {2, 291, 292, 293, 403, 404, 405, 406, 407, 408, 409, 410, 411, 412, 413, 414, 415, 416,
         417, 418, 419, 420, 421, 422, 423, 424, 427, 428, 471, 472, 473, 474, 475, 476, 508, 509}
@@ -214,9 +214,10 @@ Public Module carica_mag_imm_picturebox
             mag_imm_picturebox(i) = New PictureBox()
         Next
         For Each n As Integer In numeri
-            Dim b As New Bitmap(100, 100)
+            Dim b As New Bitmap(60, 60)
             Using g As Graphics = Graphics.FromImage(b)
                 g.Clear(Color.White)
+                g.DrawRectangle(Pens.Gray, 0, 0, 59, 59)
             End Using
             mag_imm_picturebox(n).Image = b
         Next
