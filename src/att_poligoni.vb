@@ -48,14 +48,11 @@ Public Module attiva_poligoni
         MainForm.p.Invalidate()
     End Sub
 
-    ' The keys reach the lesson through the form (KeyPreview), and the form holds the focus, so
-    ' Enter is not taken as a button's click (under Mono ActiveControl = Nothing alone keeps it);
-    ' Continue waits until the answer is right.
+    ' The keys reach the lesson through the form (KeyPreview), which takes the focus from the
+    ' buttons; Continue waits until the answer is right.
     Friend Sub prepara_tasti()
         MainForm.KeyPreview = True
-        MainForm.inizio.Enabled = False
-        MainForm.ActiveControl = Nothing
-        MainForm.Focus()
+        via_fuoco()
         sotto_es = 2
     End Sub
 
