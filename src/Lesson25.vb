@@ -17,7 +17,7 @@ Module Lesson25
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             spiega("In a Venn diagram each set is drawn as a closed line with its elements inside. When two sets have common elements the two lines overlap, and the common elements go in the shared part. Press 'Continue'.",
-                                   {"A = even numbers from 1 to 12 = {2, 4, 6, 8, 10, 12}", "B = multiples of 3 up to 12 = {3, 6, 9, 12}", "6 and 12 are in both sets: the lines of A and B overlap."})
+                                   {"A = even numbers from 1 to 12 = {2, 4, 6, 8, 10, 12}", "B = multiples of 3 up to 12 = {3, 6, 9, 12}", "6 and 12 are in both sets: the lines of A and B overlap."}, 1)
                         End If
                     Case Is > 1
                         att_niente()
@@ -26,8 +26,8 @@ Module Lesson25
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            scelta("Where does the number 6 go in the Venn diagram of A and B? Click the right answer.", Insiemi1(),
-                                   {"Only in A", "Only in B", "In the shared part of A and B", "Outside A and B"}, 3)
+                            scelta("Where does the number 6 go in the Venn diagram of A and B? Click the right answer.", {},
+                                   {"Only in A", "Only in B", "In the shared part of A and B", "Outside A and B"}, 3, 1)
                         End If
                     Case Is > 1
                         att_risposta_c(0, 0)
@@ -36,8 +36,8 @@ Module Lesson25
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            scelta("Where does the number 9 go in the Venn diagram of A and B? Click the right answer.", Insiemi1(),
-                                   {"Only in A", "Only in B", "In the shared part of A and B", "Outside A and B"}, 2)
+                            scelta("Where does the number 9 go in the Venn diagram of A and B? Click the right answer.", {},
+                                   {"Only in A", "Only in B", "In the shared part of A and B", "Outside A and B"}, 2, 1)
                         End If
                     Case Is > 1
                         att_risposta_c(0, 0)
@@ -46,8 +46,8 @@ Module Lesson25
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            scritta("How many numbers go in each part of the diagram? Write them and press 'Enter'.", Insiemi1(),
-                                    {"In the shared part:", "Only in A:", "Only in B:"}, {"2", "4", "2"})
+                            scritta("How many numbers go in each part of the diagram? Write them and press 'Enter'.", {},
+                                    {"In the shared part:", "Only in A:", "Only in B:"}, {"2", "4", "2"}, 1)
                         End If
                     Case Is > 1
                         att_scrivi_tab_t_3(0, 0, 0, 0)
@@ -95,8 +95,8 @@ Module Lesson25
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            scelta("The diagram shows all the numbers from 1 to 10. Where does the number 10 go? Click the right answer.", Insiemi2(),
-                                   {"Inside C", "Inside D", "In the shared part of C and D", "Outside C and D"}, 4)
+                            scelta("The diagram shows all the numbers from 1 to 10. Where does the number 10 go? Click the right answer.", {},
+                                   {"Inside C", "Inside D", "In the shared part of C and D", "Outside C and D"}, 4, 2)
                         End If
                     Case Is > 1
                         att_risposta_c(0, 0)
@@ -124,18 +124,26 @@ Module Lesson25
         Return {"The numbers from 1 to 10", "C = odd numbers smaller than 10 = {1, 3, 5, 7, 9}", "D = even numbers smaller than 10 = {2, 4, 6, 8}"}
     End Function
 
-    ''' <summary>Writes the given lines in light blue cards under the instruction; returns the y below them.</summary>
-    Private Function dati(righe As String()) As Integer
+    ''' <summary>
+    ''' Writes the given lines in light blue cards under the instruction, or under the Venn diagram
+    ''' of exercise venn (1: A and B overlapping, 2: C and D apart, with 10 outside both) when venn
+    ''' is not 0; returns the y below them.
+    ''' </summary>
+    Private Function dati(righe As String(), venn As Integer) As Integer
+        Dim y As Integer = 120
+        If venn = 1 Then Lesson45.diagramma(190, 350, {"A", "B"}, {"2", "4", "8", "10"}, {"6", "12"}, {"3", "9"})
+        If venn = 2 Then Lesson45.diagramma(145, 445, {"C", "D"}, {"1", "3", "5", "7", "9"}, {"10"}, {"2", "4", "6", "8"})
+        If venn > 0 Then y = 375
         Dim n As Integer = righe.Length
-        p_t_7({36}, {640}, calc_posx(20, 0, n, 1), calc_posy(120, 42, n, 1), righe, 14, {Color.LightCyan})
-        Return 140 + 42 * n
+        p_t_7({36}, {640}, calc_posx(20, 0, n, 1), calc_posy(y, 42, n, 1), righe, 14, {Color.LightCyan})
+        Return If(n = 0, y, y + 20 + 42 * n)
     End Function
 
-    ''' <summary>An explanation with its given lines; Continue goes on.</summary>
-    Private Sub spiega(consegna As String, righe As String())
+    ''' <summary>An explanation with its given lines (and the diagram venn, see dati); Continue goes on.</summary>
+    Private Sub spiega(consegna As String, righe As String(), Optional venn As Integer = 0)
         scarica_es()
         p_cons8(consegna, 100, 14, 12, 1, True, "", 1)
-        dati(righe)
+        dati(righe, venn)
         att_niente()
     End Sub
 
@@ -143,10 +151,10 @@ Module Lesson25
     ''' Each question in a white box with an empty yellow box at its right (t8_t 2, 4, ...); the
     ''' answers are typed in the yellow boxes in order.
     ''' </summary>
-    Private Sub scritta(consegna As String, righe As String(), domande As String(), risposte As String())
+    Private Sub scritta(consegna As String, righe As String(), domande As String(), risposte As String(), Optional venn As Integer = 0)
         scarica_es()
         p_cons8(consegna, 100, 14, 12, 1, True, spieg_scrivi_tab_t_3, 1)
-        Dim y0 As Integer = dati(righe)
+        Dim y0 As Integer = dati(righe, venn)
         Dim n As Integer = domande.Length
         Dim testi(2 * n - 1) As String, largh(2 * n - 1) As Integer, fondo(2 * n - 1) As Color, posti(n - 1) As Integer
         For k As Integer = 0 To n - 1
@@ -159,13 +167,16 @@ Module Lesson25
         att_scrivi_tab_t_3(risposte, posti, t8_t, True)
     End Sub
 
-    ''' <summary>The choices in grey buttons, one a row; giusta is the 1-based position of the right one.</summary>
-    Private Sub scelta(consegna As String, righe As String(), scelte As String(), giusta As Integer)
+    ''' <summary>
+    ''' The choices in grey buttons, one a row (closer under a diagram, as in Lesson45, so that four
+    ''' fit); giusta is the 1-based position of the right one.
+    ''' </summary>
+    Private Sub scelta(consegna As String, righe As String(), scelte As String(), giusta As Integer, Optional venn As Integer = 0)
         scarica_es()
         p_cons8(consegna, 100, 14, 12, 1, True, "", 1)
-        Dim y0 As Integer = dati(righe)
-        Dim n As Integer = scelte.Length
-        p_c_6({50}, {560}, calc_posx(20, 0, n, 1), calc_posy(y0, 60, n, 1), 14, scelte)
+        Dim y0 As Integer = dati(righe, venn)
+        Dim n As Integer = scelte.Length, passo As Integer = If(venn > 0, 55, 60)
+        p_c_6({passo - 10}, {560}, calc_posx(20, 0, n, 1), calc_posy(y0, passo, n, 1), 14, scelte)
         att_risposta_c(giusta, True)
     End Sub
 

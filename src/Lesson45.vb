@@ -18,7 +18,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("A = {2, 4, 6, 8, 10, 12} and B = {3, 6, 9, 12}. The intersection of A and B, written A ∩ B, is the set of the elements that belong to both A and B: in the diagram it is the part the two circles have in common. Press 'Continue' to begin.", 110, 14, 10, 1, True, "", 1)
-                            diagramma({"2", "4", "8", "10"}, {"6", "12"}, {"3", "9"})
+                            diagramma(190, 350, {"A", "B"}, {"2", "4", "8", "10"}, {"6", "12"}, {"3", "9"})
                             caselle({"A ∩ B = {6, 12}"}, 375)
                             att_niente()
                         End If
@@ -31,7 +31,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("A = {1, 2, 3, 4, 6, 12} (the divisors of 12) and B = {1, 3, 5, 15} (the divisors of 15). Look at the diagram: how many elements does A ∩ B have? Press 'Enter' after the number.", 110, 14, 10, 1, True, prep_testo.spieg_scrivi_tab_t_3, 1)
-                            diagramma({"2", "4", "6", "12"}, {"1", "3"}, {"5", "15"})
+                            diagramma(190, 350, {"A", "B"}, {"2", "4", "6", "12"}, {"1", "3"}, {"5", "15"})
                             caselle({"Number of elements of A ∩ B: "}, 375)
                             att_scrivi_tab_t_3({"2"}, {1}, t8_t, True)
                         End If
@@ -44,7 +44,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("A = {1, 2, 3, 4, 6, 12} (the divisors of 12) and B = {1, 3, 5, 15} (the divisors of 15). Which set is A ∩ B? Click the right grey panel.", 110, 14, 10, 1, True, "", 1)
-                            diagramma({"2", "4", "6", "12"}, {"1", "3"}, {"5", "15"})
+                            diagramma(190, 350, {"A", "B"}, {"2", "4", "6", "12"}, {"1", "3"}, {"5", "15"})
                             p_c_6({45}, {400}, calc_posx(40, 0, 3, 1), calc_posy(375, 55, 3, 1), 16, {"{1, 2, 3, 4, 5, 6, 12, 15}", "{1, 3}", "{2, 4, 6, 12}"})
                             att_risposta_c(2, True)
                         End If
@@ -57,7 +57,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("In a diagram, where do you write an element that belongs to both A and B? Click the right grey panel.", 110, 14, 10, 1, True, "", 1)
-                            diagramma({"2", "4", "6", "12"}, {"1", "3"}, {"5", "15"})
+                            diagramma(190, 350, {"A", "B"}, {"2", "4", "6", "12"}, {"1", "3"}, {"5", "15"})
                             p_c_6({45}, {400}, calc_posx(40, 0, 3, 1), calc_posy(375, 55, 3, 1), 16, {"In the part of A outside B", "In the part the two circles share", "Outside both circles"})
                             att_risposta_c(2, True)
                         End If
@@ -79,7 +79,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("A = {5, 10, 15, 20, 25} and B = {10, 20, 30, 40}. Where does 10 go in the diagram? Click the right grey panel.", 110, 14, 10, 1, True, "", 1)
-                            diagramma({}, {}, {})
+                            diagramma(190, 350, {"A", "B"}, {}, {}, {})
                             p_c_6({45}, {400}, calc_posx(40, 0, 3, 1), calc_posy(375, 55, 3, 1), 16, {"Only in A", "In the common part, A ∩ B", "Only in B"})
                             att_risposta_c(2, True)
                         End If
@@ -92,7 +92,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("A = {5, 10, 15, 20, 25} and B = {10, 20, 30, 40}. Where does 25 go in the diagram? Click the right grey panel.", 110, 14, 10, 1, True, "", 1)
-                            diagramma({}, {"10"}, {})
+                            diagramma(190, 350, {"A", "B"}, {}, {"10"}, {})
                             p_c_6({45}, {400}, calc_posx(40, 0, 3, 1), calc_posy(375, 55, 3, 1), 16, {"Only in A", "In the common part, A ∩ B", "Only in B"})
                             att_risposta_c(1, True)
                         End If
@@ -105,7 +105,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("A = {5, 10, 15, 20, 25} and B = {10, 20, 30, 40}. Where does 30 go in the diagram? Click the right grey panel.", 110, 14, 10, 1, True, "", 1)
-                            diagramma({"25"}, {"10"}, {})
+                            diagramma(190, 350, {"A", "B"}, {"25"}, {"10"}, {})
                             p_c_6({45}, {400}, calc_posx(40, 0, 3, 1), calc_posy(375, 55, 3, 1), 16, {"Only in A", "In the common part, A ∩ B", "Only in B"})
                             att_risposta_c(3, True)
                         End If
@@ -118,7 +118,7 @@ Module Lesson45
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
                             p_cons8("A = {5, 10, 15, 20, 25} and B = {10, 20, 30, 40}. The diagram is complete. How many elements does A ∩ B have, and which is the largest? Press 'Enter' after each number.", 110, 14, 10, 1, True, prep_testo.spieg_scrivi_tab_t_3, 1)
-                            diagramma({"5", "15", "25"}, {"10", "20"}, {"30", "40"})
+                            diagramma(190, 350, {"A", "B"}, {"5", "15", "25"}, {"10", "20"}, {"30", "40"})
                             caselle({"Elements of A ∩ B: ", "Largest element of A ∩ B: "}, 375)
                             att_scrivi_tab_t_3({"2", "20"}, {1, 2}, t8_t, True)
                         End If
@@ -129,18 +129,21 @@ Module Lesson45
     End Sub
 
     ''' <summary>
-    ''' Shows the sheet with the diagram: circle A (blue) and circle B (red) overlapping in the
-    ''' middle, with the elements of A only, of both sets and of B only written in their parts.
+    ''' Shows the sheet with the diagram of two sets (Lesson25 draws its own with it): the first
+    ''' circle (blue) around x = cxA, the second (red) around x = cxB, named by nomi, with the
+    ''' elements of the first set only, those between the centres (the part the circles share when
+    ''' they overlap, outside both when they are apart) and those of the second set only. The sheet
+    ''' reaches 210 past the second centre, so that its name stays on it.
     ''' </summary>
-    Private Sub diagramma(soloA As Object, comuni As Object, soloB As Object)
-        p_foglio_dis_6(250, 560, 0, 110, Color.White, True)
+    Public Sub diagramma(cxA As Integer, cxB As Integer, nomi As Object, soloA As Object, in_mezzo As Object, soloB As Object)
+        p_foglio_dis_6(250, cxB + 210, 0, 110, Color.White, True)
         MainForm.p.Refresh()
-        cerchio(190, Color.Blue)
-        cerchio(350, Color.Red)
-        p_l2({26}, {30}, {"A", "B"}, {55, 500}, {115}, {New Font("arial", 16 * FontScale, FontStyle.Bold)}, {1}, {0}, {Color.White}, {Color.Black})
-        elementi(soloA, 95, 2)
-        elementi(comuni, 250, 1)
-        elementi(soloB, 340, 2)
+        cerchio(cxA, Color.Blue)
+        cerchio(cxB, Color.Red)
+        p_l2({26}, {30}, nomi, {cxA - 135, cxB + 150}, {115}, {New Font("arial", 16 * FontScale, FontStyle.Bold)}, {1}, {0}, {Color.White}, {Color.Black})
+        elementi(soloA, cxA - 95, 2)
+        elementi(in_mezzo, (cxA + cxB) \ 2 - 20, 1)
+        elementi(soloB, cxB - 10, 2)
     End Sub
 
     ''' <summary>Draws a circle of radius 120 around (cx, 125) on the sheet, as 36 short segments.</summary>

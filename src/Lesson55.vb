@@ -98,7 +98,7 @@ Module Lesson55
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
-                            p_cons8("Follow this flowchart from START, one box after the other along the arrows, and write the number it writes out. Press 'Enter' after the number.", 100, 14, 12, 1, True, prep_testo.spieg_scrivi_tab_t_3, 1)
+                            p_cons8("Follow this flowchart from START, one box after the other, and write the number it writes out. Press 'Enter' after the number.", 100, 14, 12, 1, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                             caselle({"START", "Read N = 7", "Multiply N by 3", "Add 1 to N", "Write N: "}, 130)
                             att_scrivi_tab_t_3({"22"}, {5}, t8_t, True)
                         End If

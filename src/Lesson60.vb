@@ -40,7 +40,7 @@ Module Lesson60
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
-                            p_cons8("Write the perimeter and the area of this rectangle. Press 'Enter' after each result.", 100, 14, 12, 1, True, prep_testo.spieg_scrivi_tab_t_3, 1)
+                            p_cons8("Write the perimeter and the area of the rectangle with this base and height. Press 'Enter' after each result.", 100, 14, 12, 1, True, prep_testo.spieg_scrivi_tab_t_3, 1)
                             caselle({"base = 9 cm, height = 5 cm", "Perimeter in cm = ", "Area in cm² = "}, 130)
                             att_scrivi_tab_t_3({"28", "45"}, {2, 3}, t8_t, True)
                         End If

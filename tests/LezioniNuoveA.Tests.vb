@@ -74,6 +74,10 @@ Public Class LezioniNuoveATests
     <Fact>
     Sub Lesson25_VennDiagrams_StepRightMovesOn_WrongStays()
         prova(25, 1, 3)
+        ' Step 3 shows the diagram of A and B: the names, then A only, the shared part and B only.
+        Assert.True(form().p.Visible)
+        Assert.Equal({"A", "B", "2", "4", "8", "10", "6", "12", "3", "9"},
+                     carica_l2_t.l2_t.Where(Function(l) l IsNot Nothing AndAlso l.Visible).Select(Function(l) l.Text))
     End Sub
 
     <Fact>
