@@ -1,7 +1,7 @@
 Module ExerciseScreen
     ''' <summary>
     ''' vz, wa and wb hold the state of exercise 1 between events. vz is the first card turned over
-    ''' in the current trial (0 means none), wa counts card clicks since the last record, and wb
+    ''' in the current trial (0 means none), wa counts card clicks since the last shuffle, and wb
     ''' counts recorded trials. wc, wd and we play the same roles for exercise 2.
     ''' </summary>
     Private vz As Integer
@@ -92,6 +92,9 @@ Module ExerciseScreen
                                         pt(UBound(arr) + 1 + LoopIndex + 1).bringtofront()
                                     Next
                                     mescola_carte(arr)
+                                    ' A card turned over before the shuffle is not the one drawn.
+                                    vz = 0
+                                    wa = 0
                                     ' Shuffle stays disabled until Record is pressed, and the
                                     ' card-click handler uses this to decide when to enable
                                     ' Record.
@@ -114,7 +117,7 @@ Module ExerciseScreen
 
                                         pt(a3).bringtofront()
                                         wa = wa + 1
-                                        ' Only the first card clicked since the last record is
+                                        ' Only the first card clicked since the last shuffle is
                                         ' kept in vz. Later clicks in the same trial turn cards
                                         ' over but do not change what is recorded.
                                         If wa = 1 Then
@@ -335,6 +338,8 @@ Module ExerciseScreen
                                         pt(UBound(arr) + 1 + LoopIndex + 1).bringtofront()
                                     Next
                                     mescola_carte(arr)
+                                    wc = 0
+                                    wd = 0
                                     ct(1).Enabled = False
                                 End If
                             End If

@@ -51,11 +51,15 @@ Public Class LezioniCTests
         Assert.Equal(2, entrata.esercx)
     End Sub
 
-    ''' <summary>Ten trials (Shuffle, a king card, Record), then the questions on what came out.</summary>
+    ''' <summary>
+    ''' Ten trials (a queen turned over, Shuffle, a king card, Record), then the questions on what came
+    ''' out: Record takes the card drawn after the shuffle, in exercise 2 too.
+    ''' </summary>
     <Fact>
     Sub Lesson35_ExerciseScreen_StepRightMovesOn_WrongStays()
         apri(35)
         For prova As Integer = 1 To 10
+            premi(carica_pt.pt(9))
             premi(carica_ct.ct(1))
             premi(carica_pt.pt(1))
             premi(carica_ct.ct(2))
@@ -67,6 +71,11 @@ Public Class LezioniCTests
         Assert.Equal(3, entrata.sotto_es)
         continua()
         Assert.Equal(2, entrata.esercx)
+        premi(carica_pt.pt(10))
+        premi(carica_ct.ct(1))
+        premi(carica_pt.pt(1))
+        premi(carica_ct.ct(2))
+        Assert.Equal(Color.Red, carica_l1_t.l1_t(1).BackColor)
     End Sub
 
     ''' <summary>The figure must go 5 squares up: Enter where it stands is wrong.</summary>
