@@ -91,7 +91,7 @@ Module ExerciseController2
 
                 End If
             ElseIf st > 1 Then
-                att_risp.att_risposte_c(New Integer() {4}, True)
+                att_risp.att_risposte_c(New Integer() {1, 4}, True)
             End If
         End If
     End Sub

@@ -252,7 +252,7 @@ Module ExerciseScreen2
                             Dim y_istr As Object = ""
                             p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
 
-                            crea_poligono_pieno_bmp(260 * rs, 346 * FontScale, Color.Black, Color.Magenta, 2, 50 * FontScale, 6, 90)
+                            crea_poligono_pieno_bmp(260 * rs, 346 * FontScale, Color.Black, Color.Magenta, 2, 52 * FontScale, 6, 90)
 
                             Dim x_doma As Object
                             x_doma = New Integer() {550}

@@ -44,7 +44,7 @@ Module ExerciseSheet
                 Select Case memorizza(, , , , , , , , , , , True)
                     Case "inizio"
                         p_cons3("Complete the data section by entering the number that corresponds to each piece of information.", spieg_scrivi, 2)
-                        att_scrivi_tab_t_3({"€524", "3/4"}, {1, 2, 3, 4}, Cards, True)
+                        att_scrivi_tab_t_3({"€524", "3/4"}, {1, 2}, Cards, True)
                 End Select
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_t_3()
