@@ -27,7 +27,7 @@ Partial Module entrata
             Case 0
                 Lesson00.prep_int()
             Case 1
-                ExerciseController.prep_int()
+                Lesson01.prep_int()
             Case 2
                 Lesson02.prep_int()
             Case 3
@@ -35,55 +35,55 @@ Partial Module entrata
             Case 4
                 Lesson04.prep_int()
             Case 5
-                ExerciseRunner.prep_int()
+                Lesson05.prep_int()
             Case 6
-                ExerciseRunner2.prep_int()
+                Lesson06.prep_int()
             Case 7
-                Exercises.prep_int()
+                Lesson07.prep_int()
             Case 8
                 Lesson08.prep_int()
             Case 9
-                TriangleExerciseRunner.prep_int()
+                Lesson09.prep_int()
             Case 10
                 Lesson10.prep_int()
             Case 11
-                ExerciseModule.prep_int()
+                Lesson11.prep_int()
             Case 12
                 Lesson12.prep_int()
             Case 13
-                DivisionExercises.prep_int()
+                Lesson13.prep_int()
             Case 14
-                ExerciseFlow.prep_int()
+                Lesson14.prep_int()
             Case 15
                 Lesson15.prep_int()
             Case 16
-                ExerciseFlow2.prep_int()
+                Lesson16.prep_int()
             Case 17
-                ExerciseSequencer.prep_int()
+                Lesson17.prep_int()
             Case 18
                 Lesson18.prep_int()
             Case 19
                 Lesson19.prep_int()
             Case 20
-                ExerciseRunner3.prep_int()
+                Lesson20.prep_int()
             Case 21
-                ExerciseRunner4.prep_int()
+                Lesson21.prep_int()
             Case 22
-                ExerciseModule2.prep_int()
+                Lesson22.prep_int()
             Case 23
-                ExerciseModule3.prep_int()
+                Lesson23.prep_int()
             Case 24
                 Lesson24.prep_int()
             Case 25
                 Lesson25.prep_int()
             Case 26
-                ExerciseModule4.prep_int()
+                Lesson26.prep_int()
             Case 27
-                ExerciseModule5.prep_int()
+                Lesson27.prep_int()
             Case 28
                 Lesson28.prep_int()
             Case 29
-                ExerciseController2.prep_int()
+                Lesson29.prep_int()
             Case 30
                 Lesson30.prep_int()
             Case 31
@@ -95,17 +95,17 @@ Partial Module entrata
             Case 34
                 Lesson34.prep_int()
             Case 35
-                ExerciseScreen.prep_int()
+                Lesson35.prep_int()
             Case 36
-                ExerciseFlow3.prep_int()
+                Lesson36.prep_int()
             Case 37
-                ExerciseRunner5.prep_int()
+                Lesson37.prep_int()
             Case 38
                 Lesson38.prep_int()
             Case 39
                 Lesson39.prep_int()
             Case 40
-                ExerciseScreen2.prep_int()
+                Lesson40.prep_int()
             Case 41
                 Lesson41.prep_int()
             Case 42
@@ -117,9 +117,9 @@ Partial Module entrata
             Case 45
                 Lesson45.prep_int()
             Case 46
-                ExerciseSheet.prep_int()
+                Lesson46.prep_int()
             Case 47
-                ExerciseFlow4.prep_int()
+                Lesson47.prep_int()
             Case 48
                 Lesson48.prep_int()
             Case 49
@@ -127,19 +127,19 @@ Partial Module entrata
             Case 50
                 Lesson50.prep_int()
             Case 51
-                SegmentExercises.prep_int()
+                Lesson51.prep_int()
             Case 52
                 Lesson52.prep_int()
             Case 53
-                ExerciseRunner6.prep_int()
+                Lesson53.prep_int()
             Case 54
-                IntegerExercises.prep_int()
+                Lesson54.prep_int()
             Case 55
                 Lesson55.prep_int()
             Case 56
-                ExerciseRunner7.prep_int()
+                Lesson56.prep_int()
             Case 57
-                ExerciseRunner8.prep_int()
+                Lesson57.prep_int()
             Case 58
                 Lesson58.prep_int()
             Case 59

@@ -25,7 +25,7 @@ Partial Module entrata
             Case 0
                 Lesson00.ritorno_int()
             Case 1
-                ExerciseController.ritorno_int()
+                Lesson01.ritorno_int()
             Case 2
                 Lesson02.ritorno_int()
             Case 3
@@ -33,55 +33,55 @@ Partial Module entrata
             Case 4
                 Lesson04.ritorno_int()
             Case 5
-                ExerciseRunner.ritorno_int()
+                Lesson05.ritorno_int()
             Case 6
-                ExerciseRunner2.ritorno_int()
+                Lesson06.ritorno_int()
             Case 7
-                Exercises.ritorno_int()
+                Lesson07.ritorno_int()
             Case 8
                 Lesson08.ritorno_int()
             Case 9
-                TriangleExerciseRunner.ritorno_int()
+                Lesson09.ritorno_int()
             Case 10
                 Lesson10.ritorno_int()
             Case 11
-                ExerciseModule.ritorno_int()
+                Lesson11.ritorno_int()
             Case 12
                 Lesson12.ritorno_int()
             Case 13
-                DivisionExercises.ritorno_int()
+                Lesson13.ritorno_int()
             Case 14
-                ExerciseFlow.ritorno_int()
+                Lesson14.ritorno_int()
             Case 15
                 Lesson15.ritorno_int()
             Case 16
-                ExerciseFlow2.ritorno_int()
+                Lesson16.ritorno_int()
             Case 17
-                ExerciseSequencer.ritorno_int()
+                Lesson17.ritorno_int()
             Case 18
                 Lesson18.ritorno_int()
             Case 19
                 Lesson19.ritorno_int()
             Case 20
-                ExerciseRunner3.ritorno_int()
+                Lesson20.ritorno_int()
             Case 21
-                ExerciseRunner4.ritorno_int()
+                Lesson21.ritorno_int()
             Case 22
-                ExerciseModule2.ritorno_int()
+                Lesson22.ritorno_int()
             Case 23
-                ExerciseModule3.ritorno_int()
+                Lesson23.ritorno_int()
             Case 24
                 Lesson24.ritorno_int()
             Case 25
                 Lesson25.ritorno_int()
             Case 26
-                ExerciseModule4.ritorno_int()
+                Lesson26.ritorno_int()
             Case 27
-                ExerciseModule5.ritorno_int()
+                Lesson27.ritorno_int()
             Case 28
                 Lesson28.ritorno_int()
             Case 29
-                ExerciseController2.ritorno_int()
+                Lesson29.ritorno_int()
             Case 30
                 Lesson30.ritorno_int()
             Case 31
@@ -93,17 +93,17 @@ Partial Module entrata
             Case 34
                 Lesson34.ritorno_int()
             Case 35
-                ExerciseScreen.ritorno_int()
+                Lesson35.ritorno_int()
             Case 36
-                ExerciseFlow3.ritorno_int()
+                Lesson36.ritorno_int()
             Case 37
-                ExerciseRunner5.ritorno_int()
+                Lesson37.ritorno_int()
             Case 38
                 Lesson38.ritorno_int()
             Case 39
                 Lesson39.ritorno_int()
             Case 40
-                ExerciseScreen2.ritorno_int()
+                Lesson40.ritorno_int()
             Case 41
                 Lesson41.ritorno_int()
             Case 42
@@ -115,9 +115,9 @@ Partial Module entrata
             Case 45
                 Lesson45.ritorno_int()
             Case 46
-                ExerciseSheet.ritorno_int()
+                Lesson46.ritorno_int()
             Case 47
-                ExerciseFlow4.ritorno_int()
+                Lesson47.ritorno_int()
             Case 48
                 Lesson48.ritorno_int()
             Case 49
@@ -125,19 +125,19 @@ Partial Module entrata
             Case 50
                 Lesson50.ritorno_int()
             Case 51
-                SegmentExercises.ritorno_int()
+                Lesson51.ritorno_int()
             Case 52
                 Lesson52.ritorno_int()
             Case 53
-                ExerciseRunner6.ritorno_int()
+                Lesson53.ritorno_int()
             Case 54
-                IntegerExercises.ritorno_int()
+                Lesson54.ritorno_int()
             Case 55
                 Lesson55.ritorno_int()
             Case 56
-                ExerciseRunner7.ritorno_int()
+                Lesson56.ritorno_int()
             Case 57
-                ExerciseRunner8.ritorno_int()
+                Lesson57.ritorno_int()
             Case 58
                 Lesson58.ritorno_int()
             Case 59

@@ -14,7 +14,7 @@ Public Class FlussoTests
     End Sub
 
     ''' <summary>
-    ''' ExerciseModule4 (code 26) opens and closes both its exercises with steps armed by
+    ''' Lesson26 opens and closes both its exercises with steps armed by
     ''' att_niente: step 1 and 10 of exercise 1, step 8 (the last) of exercise 2.
     ''' </summary>
     <Fact>

@@ -1,4 +1,4 @@
-Module ExerciseRunner7
+Module Lesson56
 
     Private Sub esercizio01()
         Select Case ActiveStep

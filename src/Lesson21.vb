@@ -1,5 +1,5 @@
 Option Explicit On
-Module ExerciseRunner4
+Module Lesson21
     Private Sub esercizio01()
         If ActiveStep = 1 Then
             Select Case sotto_es

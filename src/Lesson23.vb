@@ -1,4 +1,4 @@
-Module ExerciseModule3
+Module Lesson23
     Private Sub esercizio01()
         Select Case ActiveStep
             Case 1

@@ -1,6 +1,6 @@
 Imports System.Globalization
 
-Module ExerciseFlow
+Module Lesson14
     Private Sub esercizio01()
         Dim a = ActiveStep
         If a <> 1 And a <> 2 And a <> 3 Then Exit Sub

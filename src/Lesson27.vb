@@ -1,4 +1,4 @@
-Module ExerciseModule5
+Module Lesson27
     ''' <summary>
     ''' Weight problem in steps: 128 q - 45 q = 83 q per trip, then 83 x 24 trips = 1992 q, then
     ''' 1992 q = 199.2 t (1 t = 10 q). Each ActiveStep prepares its screen only when memorizza

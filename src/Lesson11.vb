@@ -2,7 +2,7 @@
 ''' These are exercises on dividing by 10. Each esercizioNN selects the step on ActiveStep and the
 ''' sub-step on sotto_es. Only sub-step 1 lays out the screen.
 ''' </summary>
-Module ExerciseModule
+Module Lesson11
 
     ''' <summary>
     ''' Removing the final zero turns 320 into 32. Two questions follow on what the 3 hundreds and

@@ -3,7 +3,7 @@
 ''' cards at left (80,280), top (242,195), right (400,280) and bottom (242,375). The blue left card
 ''' holds the starting number.
 ''' </summary>
-Module ExerciseModule2
+Module Lesson22
     Sub inizio()
         Const vera As Boolean = True
         Select Case MainForm.rit.Visible

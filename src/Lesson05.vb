@@ -1,4 +1,4 @@
-Module ExerciseRunner
+Module Lesson05
 
     ''' <summary>
     ''' This builds exercise 1 only when ActiveStep and sotto_es are both 1. A later sotto_es sends

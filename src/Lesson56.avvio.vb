@@ -1,4 +1,4 @@
-Partial Module ExerciseRunner7
+Partial Module Lesson56
 
 
     Public Sub inizio()

@@ -4,7 +4,7 @@
 ''' check and draws nothing. The variables are Object and are compared with Integer literals,
 ''' which needs Option Strict Off.
 ''' </summary>
-Module ExerciseController2
+Module Lesson29
 
 #Region "funzioni_calcolo_esercizi__relativo_agli_interventi"
 

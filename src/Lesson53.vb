@@ -1,4 +1,4 @@
-Module ExerciseRunner6
+Module Lesson53
     Private Sub esercizio01()
         ' Exercise 1 is the only one split into two ActiveStep cases. Step 1 draws the operation
         ' and waits, and step 2 runs the guided division. The other exercises draw and start the

@@ -1,4 +1,4 @@
-Module ExerciseSequencer
+Module Lesson17
     ''' <summary>
     ''' Triangular flowerbed: base 40 dm, slanted sides 3 m, fencing at 24 euros per metre. Step 1
     ''' draws the layout, 2 takes the data, 3 to 5 the operations, 6 and 7 the answers, 8 closes.

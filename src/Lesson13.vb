@@ -2,7 +2,7 @@
 ''' Exercises for the lesson on the invariant property of division. Each esercizioNN handles its own
 ''' ActiveStep and sotto_es values, and ritorno picks which one runs from esercx.
 ''' </summary>
-Module DivisionExercises
+Module Lesson13
 
     Private Sub esercizio01()
         If ActiveStep = 1 Then

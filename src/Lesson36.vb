@@ -1,4 +1,4 @@
-Module ExerciseFlow3
+Module Lesson36
     Private Sub esercizio01()
         ' ActiveStep selects the screen of the exercise. With sotto_es 1 the screen is built; with
         ' higher values only the same check is called again.

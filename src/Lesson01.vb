@@ -1,4 +1,4 @@
-Module ExerciseController
+Module Lesson01
     ''' <summary>
     ''' Exercise 1: the pupil colours tenths across four circles. Odd steps give the amount as a
     ''' fraction over 10 and even steps give the same amount as a mixed number.

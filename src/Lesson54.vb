@@ -1,4 +1,4 @@
-Module IntegerExercises
+Module Lesson54
 
     ''' <summary>
     ''' Exercise 1 takes two steps. Step 1 only shows 76.35 : 1.2 with instructions. Step 2

@@ -1,4 +1,4 @@
-Module ExerciseScreen2
+Module Lesson40
 
     ''' <summary>
     ''' Five translation steps on one grid, then a question. Each step starts the figure where the

@@ -1,4 +1,4 @@
-Module ExerciseFlow2
+Module Lesson16
     ''' <summary>
     ''' Each exercise runs as a sequence of steps: ActiveStep picks the stage and sotto_es the
     ''' sub-step. Data: opening 3 m, length 30 m, width 20 m. Answers: 100 m of perimeter and 97 m

@@ -1,4 +1,4 @@
-Module ExerciseFlow4
+Module Lesson47
 
     ''' <summary>
     ''' First problem, in eleven steps: show the text and data panel, copy revenue and fraction,

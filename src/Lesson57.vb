@@ -1,4 +1,4 @@
-Module ExerciseRunner8
+Module Lesson57
     Private Sub esercizio01()
         Select Case ActiveStep
             Case 1

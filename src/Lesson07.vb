@@ -1,4 +1,4 @@
-Module Exercises
+Module Lesson07
     ''' <summary>
     ''' Exercise 1: profit on 37 T-shirts. Each Case of ActiveStep is one of the 8 steps counted in
     ''' eserc(1), from data entry to answer sentence.

@@ -2,7 +2,7 @@
 ''' Lesson module on fractions of line segments. On the grid, 20 drawing units stand for 1 cm. The
 ''' 24 cm segment runs from x = 40 to x = 520, which is 480 units.
 ''' </summary>
-Module SegmentExercises
+Module Lesson51
     ''' <summary>
     ''' Exercise 1 has four steps that share one drawing. Step 1 asks for the whole length (24 cm).
     ''' Steps 2 to 4 add the quarter marks and ask for 1/4, 3/4 and 2/4, revealing one more card

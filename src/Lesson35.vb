@@ -1,4 +1,4 @@
-Module ExerciseScreen
+Module Lesson35
     ''' <summary>
     ''' vz, wa and wb hold the state of exercise 1 between events. vz is the first card turned over
     ''' in the current trial (0 means none), wa counts card clicks since the last shuffle, and wb

@@ -1,4 +1,4 @@
-Module ExerciseSheet
+Module Lesson46
 #Region "esercizio01"
     ''' <summary>
     ''' Exercise 1 goes data, then three operations each written and then worked out, then two

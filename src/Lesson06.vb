@@ -1,4 +1,4 @@
-Module ExerciseRunner2
+Module Lesson06
     Private Sub esercizio01()
         ' Problem 1, ballpoint pens, with its text loaded as probl_07. esercizio0N always loads
         ' probl_ plus N + 6. The steps run in order: text and boxes, first operation, second

@@ -2,7 +2,7 @@
 ''' Runs the two geometry word problems of this chapter. Each call builds or checks one step, chosen
 ''' by esercx, ActiveStep and sotto_es.
 ''' </summary>
-Module ExerciseRunner5
+Module Lesson37
 
     ''' <summary>
     ''' Fence problem. The worked chain is 12 dm x 8 = 96 dm, then 96 dm = 9.6 m, then 9.6 x 12

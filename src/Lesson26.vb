@@ -1,4 +1,4 @@
-Module ExerciseModule4
+Module Lesson26
     ''' <summary>
     ''' Tuna problem: gross 2.2 hg, tare 40 g, 75 cans. Steps: copy data, 40 g = 0.4 hg, 2.2 - 0.4 =
     ''' 1.8 hg net per can, 1.8 × 75 = 135 hg net in all, then the two answers. The step count, 10,

@@ -1,4 +1,4 @@
-Module ExerciseRunner3
+Module Lesson20
     Private Sub esercizio01()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then

@@ -3,7 +3,7 @@
 ''' sotto_es the sub-step. ritorno is the single place that draws whichever exercise esercx points
 ''' to.
 ''' </summary>
-Module TriangleExerciseRunner
+Module Lesson09
     ''' <summary>
     ''' The pupil sorts by sides: fifteen triangle images are laid out beside a red ellipse, and the
     ''' equilateral ones must be moved into it. Exercises 2, 3, 6, 7 and 8 use the same layout and
