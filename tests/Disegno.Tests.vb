@@ -1,7 +1,7 @@
 ''' <summary>
-''' The grid operations and the abacus (issue 6), the drawing checkers (issue 7) and the
-''' polygons and pictures (issue 8), each in a real lesson step opened with vai_a. The tenths
-''' (lesson 1), the pictures moved into the set (9) and the segment (51) are in the lesson tests.
+''' The grid operations and the abacus, the drawing checkers and the polygons and pictures, each
+''' in a real lesson step opened with vai_a. The tenths (lesson 1), the pictures moved into the set
+''' (9) and the segment (51) are in the lesson tests.
 ''' </summary>
 Public Class DisegnoTests
     ''' <summary>Lesson 57, exercise 1: 82.5 : 3 (step 4) and 27.5 x 2 (step 6) typed on the grid.</summary>

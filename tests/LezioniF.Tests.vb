@@ -1,9 +1,9 @@
 ''' <summary>
-''' The new lessons 34-60 (LessonNN modules), each opened by its code as the pupil does: past the
-''' explanation, the first step that asks for an answer refuses a wrong one and moves on after the
-''' right one.
+''' Lessons 34, 38, 39, 41-45, 48-50, 52, 55 and 58-60, each opened by its code as the pupil does:
+''' past the explanation, the first step that asks for an answer refuses a wrong one and moves on
+''' after the right one.
 ''' </summary>
-Public Class LezioniNuoveBTests
+Public Class LezioniFTests
     <Fact>
     Sub Lesson34_Divisions_StepRightMovesOn_WrongStays()
         passo(34, Sub() scrivi("9"), Sub() scrivi("7" & vbCr & "5" & vbCr))

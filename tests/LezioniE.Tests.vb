@@ -1,9 +1,9 @@
 ''' <summary>
-''' Lessons 2-33 of issues 9 and 10: each opened by its code, past its explanation, on the first
-''' step that asks (step 2 of exercise 1): a wrong answer counts one error and stays, the right one
-''' completes the step and Continue goes to step 3.
+''' Lessons 2, 3, 4, 8, 10, 12, 15, 18, 19, 24, 25, 28 and 30-33: each opened by its code, past its
+''' explanation, on the first step that asks (step 2 of exercise 1): a wrong answer counts one error
+''' and stays, the right one completes the step and Continue goes to step 3.
 ''' </summary>
-Public Class LezioniNuoveATests
+Public Class LezioniETests
     ''' <summary>Typed answers are strings (vbCr is Enter); a click is the index of the ct button.</summary>
     Private Sub prova(ByVal codice As Integer, ByVal sbagliato As Object, ByVal giusto As Object)
         apri(codice)
