@@ -11,7 +11,7 @@ Module Lesson06
                         ' A step's setup runs only when memorizza returns "inizio". Any other
                         ' return value leaves the screen unchanged on this first sub-step. Every
                         ' step of all six problems opens with this same call and test.
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -35,7 +35,7 @@ Module Lesson06
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -53,7 +53,7 @@ Module Lesson06
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -69,7 +69,7 @@ Module Lesson06
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -86,7 +86,7 @@ Module Lesson06
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -99,7 +99,7 @@ Module Lesson06
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -119,7 +119,7 @@ Module Lesson06
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -137,7 +137,7 @@ Module Lesson06
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -152,7 +152,7 @@ Module Lesson06
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -165,7 +165,7 @@ Module Lesson06
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -181,7 +181,7 @@ Module Lesson06
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -194,7 +194,7 @@ Module Lesson06
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -213,7 +213,7 @@ Module Lesson06
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -231,7 +231,7 @@ Module Lesson06
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -244,7 +244,7 @@ Module Lesson06
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -259,7 +259,7 @@ Module Lesson06
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -272,7 +272,7 @@ Module Lesson06
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -285,7 +285,7 @@ Module Lesson06
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -304,7 +304,7 @@ Module Lesson06
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -322,7 +322,7 @@ Module Lesson06
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -335,7 +335,7 @@ Module Lesson06
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -350,7 +350,7 @@ Module Lesson06
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -363,7 +363,7 @@ Module Lesson06
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -376,7 +376,7 @@ Module Lesson06
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -395,7 +395,7 @@ Module Lesson06
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -417,7 +417,7 @@ Module Lesson06
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -432,7 +432,7 @@ Module Lesson06
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -445,7 +445,7 @@ Module Lesson06
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -458,7 +458,7 @@ Module Lesson06
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -471,7 +471,7 @@ Module Lesson06
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -490,7 +490,7 @@ Module Lesson06
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -510,7 +510,7 @@ Module Lesson06
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -525,7 +525,7 @@ Module Lesson06
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -538,7 +538,7 @@ Module Lesson06
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -551,7 +551,7 @@ Module Lesson06
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         
@@ -564,7 +564,7 @@ Module Lesson06
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 '********************************************
                                 'cons1 e cons3 sono commessi per 6.04         

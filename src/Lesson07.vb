@@ -11,7 +11,7 @@ Module Lesson07
                     Case 1
                         ' The setup below runs only when memorizza returns "inizio". Any other
                         ' value leaves this step untouched.
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "Solve this problem in two steps. Press 'Continue' or 'Enter' to begin."
                                 p_cons8(sc1, 110, 18, 12, 9, True, "", 3)
@@ -62,7 +62,7 @@ Module Lesson07
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim cons = "Complete the data section by writing the number related to that item, including any unit if needed."
                                 p_cons3(cons, spieg_scrivi, 2)
@@ -80,7 +80,7 @@ Module Lesson07
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "Write the first operation in the first white box without the result and then press 'Enter'. Since there are two ways to solve the problem, choose the one in which the first operation is a subtraction."
                                 ' The font is scaled by FontScale like every other font in this
@@ -105,7 +105,7 @@ Module Lesson07
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "Carry out the operation on the grid (read the explanations beside it)."
                                 p_cons3(sc1, spieg_operaz, 1)
@@ -146,7 +146,7 @@ Module Lesson07
                 Select Case sotto_es
                     Case 1
 
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 ' The grid cells and lines from the subtraction are hidden, and
                                 ' the line tags cleared, before the next operation is typed.
@@ -182,7 +182,7 @@ Module Lesson07
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 Dim sc1 = "Carry out the operation on the grid (read the explanations beside it)."
@@ -225,7 +225,7 @@ Module Lesson07
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 ' The hiding runs up to 49 operation boxes, beyond the 30 cleared
                                 ' in step 5.
@@ -256,7 +256,7 @@ Module Lesson07
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "The problem is finished, you may proceed."
                                 p_cons1(sc1)
@@ -280,7 +280,7 @@ Module Lesson07
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "Solve this problem in two steps. Press 'Continue' or 'Enter' to begin."
                                 p_cons8(sc1, 110, 18, 12, 9, True, "", 3)
@@ -326,7 +326,7 @@ Module Lesson07
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim cons = "Complete the data section by writing the number related to that item, including any unit if needed."
                                 p_cons3(cons, spieg_scrivi, 2)
@@ -343,7 +343,7 @@ Module Lesson07
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "Write the first operation in the first white box without the result and then press 'Enter'. Since there are two ways to solve the problem, choose the one in which the first operation is an addition."
                                 MainForm.porta_cons.Font = New Font("arial", 14 * FontScale, FontStyle.Bold)
@@ -363,7 +363,7 @@ Module Lesson07
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "Carry out the operation on the grid (read the explanations beside it)."
                                 p_cons3(sc1, spieg_operaz, 1)
@@ -405,7 +405,7 @@ Module Lesson07
                 Select Case sotto_es
                     Case 1
 
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 For LoopIndex = 1 To 30
                                     OperationBoxes(LoopIndex).visible = False
@@ -435,7 +435,7 @@ Module Lesson07
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 Dim sc1 = "Carry out the operation on the grid (read the explanations beside it)."
@@ -476,7 +476,7 @@ Module Lesson07
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 For LoopIndex = 1 To 49
                                     OperationBoxes(LoopIndex).visible = False
@@ -504,7 +504,7 @@ Module Lesson07
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(,,,,,,,,,,, True)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim sc1 = "The problem is finished, you may proceed."
                                 p_cons1(sc1)

@@ -15,8 +15,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         ' The screen is laid out only when memorizza, called with just its 12th
                         ' argument True, returns "inizio". On any other result this call lays out
                         ' nothing.
@@ -58,8 +58,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "By removing one zero, the number has changed. Before, there were 3 hundreds; what have the 3 hundreds become now?"
@@ -91,8 +91,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 2 tens; what have the two tens become now?"
@@ -134,8 +134,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
@@ -166,8 +166,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "By removing one zero, the number has changed. Before, there were 5 thousands; what have the 5 thousands become now?"
@@ -197,8 +197,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 4 hundreds; what have the 4 hundreds become now?"
@@ -228,8 +228,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 3 tens; what have the 3 tens become now?"
@@ -259,8 +259,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "If we remove the final zero from a number, what happens to this number?"
@@ -300,7 +300,7 @@ Module Lesson11
                     Case 1
                         Dim es
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
                         If es = "inizio" Then
                             ' scarica_es is called only in step 1 of the three table exercises
                             ' (03, 06, 09). It runs before the explanation and the table are laid
@@ -349,8 +349,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
@@ -385,8 +385,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "By placing the dot, the number has changed. Before, there were 4 hundreds; what have the 4 hundreds become now?"
@@ -416,8 +416,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 3 tens; what have the 3 tens become now?"
@@ -447,8 +447,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 2 units; what have the 2 units become now?"
@@ -488,8 +488,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
@@ -520,8 +520,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "By placing the dot, the number has changed. Before, there were 7 thousands; what have the 7 thousands become now?"
@@ -551,8 +551,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 5 hundreds; what have the 5 hundreds become now?"
@@ -582,8 +582,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 3 tens; what have the 3 tens become now?"
@@ -613,8 +613,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there was 1 unit; what has the 1 unit become now?"
@@ -644,8 +644,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "If we place a dot on the last digit of a whole number, what happens to this number?"
@@ -685,7 +685,7 @@ Module Lesson11
                     Case 1
                         Dim es
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
                         If es = "inizio" Then
                             scarica_es()
                             'scrittura di una spiegazione
@@ -719,7 +719,7 @@ Module Lesson11
                     Case 1
                         Dim es
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Attention: in these last two divisions, if we place the dot before the last digit, we must put a zero in front of it — that is, 3 ÷ 10 = 0.3."
@@ -752,8 +752,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
@@ -784,8 +784,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "By moving the dot, the number has changed. Before, there were 4 tens; what have the 4 tens become now?"
@@ -815,8 +815,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 3 units; what have the 3 units become now?"
@@ -846,8 +846,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 2 tenths; what have the 2 tenths become now?"
@@ -888,8 +888,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
@@ -920,8 +920,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "By moving the dot, the number has changed. Before, there were 7 hundreds; what have the 7 hundreds become now?"
@@ -951,8 +951,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 5 tens; what have the 5 tens become now?"
@@ -982,8 +982,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there were 3 units; what have the 3 units become now?"
@@ -1013,8 +1013,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Before, there was 1 tenth; what has the 1 tenth become now?"
@@ -1044,8 +1044,8 @@ Module Lesson11
                     Case 1
                         Dim es, press_invio
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
-                        press_invio = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
+                        press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "If we move the dot one place to the left in a decimal number, what happens to this number?"
@@ -1086,7 +1086,7 @@ Module Lesson11
                     Case 1
                         Dim es
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
                         If es = "inizio" Then
                             scarica_es()
                             'scrittura di una spiegazione
@@ -1121,7 +1121,7 @@ Module Lesson11
                     Case 1
                         Dim es
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Attention: in this division, if we place the decimal point before the last digit, we must put a zero in front of it — that is, 2.3 ÷ 10 = 0.23."
@@ -1143,7 +1143,7 @@ Module Lesson11
                     Case 1
                         Dim es
                         '**********************************
-                        es = memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        es = memorizza(, , , , , , , , , , , True)
                         If es = "inizio" Then
                             Dim a1, a2
                             a1 = "Attention: in this division, if we place the decimal point before the last digit, we must put another zero in front of it — that is, 0.7 ÷ 10 = 0.07."

@@ -7,7 +7,7 @@ Module Lesson13
     Private Sub esercizio01()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Rewrite in the right column the divisions from the left column by multiplying both terms of the division by two, as you can see in the example in the first row.", 100, 14, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     ' The ten strings fill a five-row, two-column table row by row. Odd positions
                     ' are the left column and even positions the right. Empty strings mark the
@@ -26,7 +26,7 @@ Module Lesson13
             End If
         ElseIf ActiveStep = 2 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     For LoopIndex = 1 To 10
                         ' In this step all ten cells, including the example row and the left
                         ' column, take an answer (indices 1 to 10 below). So they all get the same
@@ -43,7 +43,7 @@ Module Lesson13
             End If
         ElseIf ActiveStep = 3 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("By multiplying both the dividend and the divisor by 2, what do you notice? Choose the correct answer.", 100, 14, 12, 1, True, "", 1)
                     p_c_6({60}, {460}, calc_posx(50, 180, 2, 1), calc_posy(450, 40, 2, 1), 14, {"I notice that the results have stayed the same.", "I notice that the results have changed."})
                     ' Answer indices are 1-based positions in the statement array, so 1 is "the
@@ -60,7 +60,7 @@ Module Lesson13
     Private Sub esercizio02()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Rewrite in the right column the divisions from the left column by multiplying both terms of the division by 3, as you can see in the example in the first row.", 100, 14, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     ' The row "8:1=" times 3 becomes "24:3=". Because of that, the step 2 results
                     ' for that row are 8, not 2 or 3.
@@ -72,7 +72,7 @@ Module Lesson13
             End If
         ElseIf ActiveStep = 2 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     For LoopIndex = 1 To 10
                         Cards(LoopIndex).BackColor = Color.Yellow
                     Next
@@ -85,7 +85,7 @@ Module Lesson13
             End If
         ElseIf ActiveStep = 3 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Think and click on the statements written in the grey panels that are true.", 100, 14, 12, 1, True, "", 1)
                     Dim a1 As Object = "By multiplying by 3, the results have stayed the same."
                     Dim b1 As Object = "By multiplying by 3, the results have changed."
@@ -107,7 +107,7 @@ Module Lesson13
     Private Sub esercizio03()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Rewrite in the right column the divisions from the left column by dividing both terms of the division by 2, as you can see in the example in the first row.", 100, 14, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     ' This is the reverse of esercizio01. Halving both terms turns 12:4 into 6:3
                     ' with the same result, 3.
@@ -119,7 +119,7 @@ Module Lesson13
             End If
         ElseIf ActiveStep = 2 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     For LoopIndex = 1 To 10
                         Cards(LoopIndex).BackColor = Color.Yellow
                     Next
@@ -131,7 +131,7 @@ Module Lesson13
             End If
         ElseIf ActiveStep = 3 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Think and click on the statements written in the grey panels that are true.", 100, 14, 12, 1, True, "", 1)
                     Dim a1 As Object = "By dividing by 2, the results have stayed the same."
                     Dim b1 As Object = "By dividing by 2, the results have changed."
@@ -154,7 +154,7 @@ Module Lesson13
     Private Sub esercizio04()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("The characteristic previously observed regarding divisions is called the INVARIANT PROPERTY of division. What does this property tell us? Click on the correct answer written in the grey panels.", 120, 14, 12, 1, True, "", 1)
                     Dim a1 As Object = "The INVARIANT PROPERTY says: by multiplying or dividing both terms of the division by the same number, the result does not change."
                     Dim b1 As Object = "The INVARIANT PROPERTY says: by swapping the two terms of the division, the result does not change."
@@ -172,7 +172,7 @@ Module Lesson13
     Private Sub esercizio05()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Applying the invariant property, multiply both terms by 2 and write the result.", 120, 12, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     p_t_7({40}, {150}, calc_posx(50, 200, 5, 2), calc_posy(140, 60, 5, 2), {"70:5=", "140:10=14", "125:5=", "", "80:5=", "", "120:5=", "", "325:5", ""}, 18, {Color.Yellow})
                     ' Here the expected entry is the whole rewritten division with its result. For
@@ -188,7 +188,7 @@ Module Lesson13
     Private Sub esercizio06()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Applying the invariant property, divide both terms by 2 and write the result.", 120, 12, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     p_t_7({40}, {150}, calc_posx(50, 200, 5, 2), calc_posy(140, 60, 5, 2), {"140:20=", "70:10=7", "300:20=", "", "1000:20=", "", "70:20=", "", "600:20=", ""}, 18, {Color.Yellow})
                     ' Decimal answers are written with a point. The entry for 70:20 halved is
@@ -204,7 +204,7 @@ Module Lesson13
     Private Sub esercizio07()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Applying the invariant property, divide both terms by 2 and write the result.", 120, 12, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     p_t_7({40}, {150}, calc_posx(50, 200, 5, 2), calc_posy(140, 60, 5, 2), {"140:4=", "70:2=35", "300:4=", "", "1000:4=", "", "100:4=", "", "600:4=", ""}, 18, {Color.Yellow})
                     ' Halving 300:4 gives 150:2, so the entry is "150:2=75".
@@ -219,7 +219,7 @@ Module Lesson13
     Private Sub esercizio08()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Applying the invariant property, divide both terms by 10 and write the result.", 120, 12, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     p_t_7({40}, {150}, calc_posx(50, 200, 5, 2), calc_posy(140, 60, 5, 2), {"1400:100=", "140:10=14", "300:100=", "", "1000:100=", "", "2300:100=", "", "2400:100=", ""}, 18, {Color.Yellow})
                     ' Dividing both terms by 10 gives the same result. For example, 300:100
@@ -235,7 +235,7 @@ Module Lesson13
     Private Sub esercizio09()
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Applying the invariant property, divide both terms by 10 and write the result.", 120, 12, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     p_t_7({40}, {180}, calc_posx(50, 200, 5, 2), calc_posy(140, 60, 5, 2), {"1450:100=", "145:10=14.5", "350:100=", "", "1230:100=", "", "2310:100=", "", "2460:100=", ""}, 18, {Color.Yellow})
                     ' Dividing by 10 here leaves a non-integer result. For example, 350:100
@@ -253,7 +253,7 @@ Module Lesson13
 
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("To divide any number by 100, you simply need to divide it by 10 twice in a row. Now directly perform the following divisions.", 120, 12, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     ' Unlike the earlier tables, every cell holds its own division. Only cell 1 is
                     ' a worked example with its result already written.
@@ -272,7 +272,7 @@ Module Lesson13
 
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("To divide any number by 100, you simply need to divide it by 10 twice in a row. Now directly perform the following divisions.", 120, 12, 12, 1, True, spieg_scrivi_tab_t_3, 1)
                     p_t_7({40}, {220}, calc_posx(50, 240, 5, 2), calc_posy(140, 60, 5, 2), {"345:100=3.45", "2456:100=", "4527:100=", "234.5:100=", "145.6:100=", "15.45:100=", "15:100=", "5.5:100=", "7:100=", "0.5:100="}, 18, {Color.Yellow})
                     ' Results shift the decimal point two places left. For example, 15.45:100

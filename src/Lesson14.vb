@@ -6,8 +6,8 @@ Module Lesson14
         If a <> 1 And a <> 2 And a <> 3 Then Exit Sub
         Dim s = sotto_es
         If s = 1 Then
-            Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
-            Dim memo2 = memorizza(, , , , , , , , , , , , , True, , , , , ) 'secondo refresh
+            Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
+            Dim memo2 = memorizza(, , , , , , , , , , , , , True) 'secondo refresh
             ' The setup runs only when memorizza returns "inizio"; on any other call at sub-step 1
             ' nothing is redrawn.
             If memo1 = "inizio" Then
@@ -44,8 +44,8 @@ Module Lesson14
     Private Sub esercizio02()
         ' Unlike exercises 1, 3, 4 and 5, memorizza is called here before the step guard, so it
         ' runs even when the guard then exits.
-        Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
-        Dim memo2 = memorizza(, , , , , , , , , , , , , True, , , , , ) 'secondo refresh
+        Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
+        Dim memo2 = memorizza(, , , , , , , , , , , , , True) 'secondo refresh
         Dim a = ActiveStep
         If a <> 1 And a <> 2 And a <> 3 And a <> 4 Then Exit Sub
         Dim s = sotto_es
@@ -82,7 +82,7 @@ Module Lesson14
         If a <> 1 And a <> 2 And a <> 3 And a <> 4 Then Exit Sub
         Dim s = sotto_es
         If s = 1 Then
-            Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
+            Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
             If memo1 = "inizio" Then
 
                 scarica_es()
@@ -124,7 +124,7 @@ Module Lesson14
         If a <> 1 And a <> 2 And a <> 3 And a <> 4 Then Exit Sub
         Dim s = sotto_es
         If s = 1 Then
-            Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
+            Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
             If memo1 = "inizio" Then
 
                 scarica_es()
@@ -160,7 +160,7 @@ Module Lesson14
         If a <> 1 And a <> 2 And a <> 3 And a <> 4 And a <> 5 And a <> 6 And a <> 7 And a <> 8 Then Exit Sub
         Dim s = sotto_es
         If s = 1 Then
-            Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
+            Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
             If memo1 = "inizio" Then
 
                 scarica_es()
@@ -203,8 +203,8 @@ Module Lesson14
     End Sub
 
     Private Sub esercizio06()
-        Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
-        Dim memo2 = memorizza(, , , , , , , , , , , , , True, , , , , ) 'secondo refresh
+        Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
+        Dim memo2 = memorizza(, , , , , , , , , , , , , True) 'secondo refresh
         Dim a = ActiveStep
         If a <> 1 And a <> 2 And a <> 3 And a <> 4 And a <> 5 And a <> 6 And a <> 7 And a <> 8 Then Exit Sub
         Dim s = sotto_es
@@ -242,7 +242,7 @@ Module Lesson14
         If a = 1 Then
             Dim s = sotto_es
             If s = 1 Then
-                Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
+                Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
                 If memo1 = "inizio" Then
                     Dim txt1 = "Write the number in words as in the example. Press 'Enter' to move to the next card."
                     Dim txt2 = "You must pay close attention to pressing the correct letters on the keyboard because every typing error is recorded immediately, and the writing does not continue until the required character is pressed. When a card is completed, you must press 'Enter' to move on to the next one."
@@ -273,7 +273,7 @@ Module Lesson14
         If a = 1 Then
             Dim s = sotto_es
             If s = 1 Then
-                Dim memo1 = memorizza(, , , , , , , , , , , True, , , , , , , ) 'inizio sotto_es
+                Dim memo1 = memorizza(, , , , , , , , , , , True) 'inizio sotto_es
                 If memo1 = "inizio" Then
                     Dim txt1 = "Write the number in digits as in the example."
                     Dim txt2 = ""

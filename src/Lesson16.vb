@@ -12,7 +12,7 @@ Module Lesson16
                         ' The setup below runs only when this call returns "inizio". An empty
                         ' string or any other value leaves the screen as it is. The same call
                         ' opens every step of both exercises.
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons8("Solve this two‑step problem. Press 'Continue' to begin.", 90, 14, 12, 9, True, "", 3)
                                 prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_15", "f.i.n.e.15")
@@ -68,7 +68,7 @@ Module Lesson16
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim st1 As String = "Complete the data section by writing the number related to that item and the corresponding unit symbol."
                                 p_cons3(st1, spieg_scrivi, 2)
@@ -95,7 +95,7 @@ Module Lesson16
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
 
                             Case "inizio"
                                 Dim st1 As String = "Write the first operation with its result on the white card and then press 'Enter'." : p_cons1(st1)
@@ -120,7 +120,7 @@ Module Lesson16
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim st As String = "Write the second operation with its result in the second white box and then press 'Enter'." : Dim st1 As String = "" : p_cons3(st, st1, 3)
 
@@ -143,7 +143,7 @@ Module Lesson16
 
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim st As String = "Complete the box with the first answer." : Dim st1 = spieg_scrivi_etich_mezzo_t : p_cons3(st, st1, 1)
 
@@ -163,7 +163,7 @@ Module Lesson16
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim st As String = "Complete the box with the second answer." : Dim st1 = spieg_scrivi_etich_mezzo_t : p_cons3(st, st1, 1)
 
@@ -181,7 +181,7 @@ Module Lesson16
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim st As String = "The problem is finished, you may proceed."
                                 p_cons1(st)
@@ -206,7 +206,7 @@ Module Lesson16
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 'TIPO_15 b_rtb6x
                                 Dim st3 As String = "Solve this two‑step problem. Press 'Continue' to begin."
@@ -256,7 +256,7 @@ Module Lesson16
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim st1 As String = "Complete the data section by writing the number related to that item."
                                 p_cons3(st1, spieg_scrivi, 2)
@@ -278,7 +278,7 @@ Module Lesson16
 
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
 
                             Case "inizio"
                                 Dim st As String = "Write the first operation without the result on the white card and then press 'Enter'."
@@ -311,7 +311,7 @@ Module Lesson16
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
 
                             Case "inizio"
                                 Dim st As String = "Do the operation on the grid (read the explanations beside it)."
@@ -359,7 +359,7 @@ Module Lesson16
 
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
 
                             Case "inizio"
 
@@ -396,7 +396,7 @@ Module Lesson16
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
 
                             Case "inizio"
                                 Dim st As String = "Do the operation on the grid (read the explanations beside it)."
@@ -448,7 +448,7 @@ Module Lesson16
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
 
                             Case "inizio"
 
@@ -479,7 +479,7 @@ Module Lesson16
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim st As String = "The problem is finished, you may proceed."
                                 p_cons1(st)

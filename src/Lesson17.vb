@@ -11,7 +11,7 @@ Module Lesson17
                     Case 1
                         ' The setup runs only when memorizza returns "inizio"; any other return
                         ' leaves the step untouched. The same test guards every step.
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             'enunciato
                             Dim blc As String = "Solve this problem in three steps. Press 'Continue' or 'Enter' to begin."
                             Dim op As String = ""
@@ -80,7 +80,7 @@ Module Lesson17
             Case 2
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Complete the data section by writing the number related to that item along with the appropriate unit symbol."
                             prep_cons.p_cons3(sistr, spieg_scrivi, 2)
                             Dim b() = {1, 2, 3}
@@ -98,7 +98,7 @@ Module Lesson17
             Case 3
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Write the first operation (equivalence) with the result on the white card and then press 'Enter'."
                             prep_cons.p_cons1(sistr)
                             ' The base is turned into metres before summing: 40 dm = 4 m. The
@@ -113,7 +113,7 @@ Module Lesson17
             Case 4
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Write the second operation with its result in the second white box and then press 'Enter'."
                             prep_cons.p_cons1(sistr)
                             ' Perimeter with two 3 m sides. Every order of the addends is
@@ -128,7 +128,7 @@ Module Lesson17
             Case 5
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Write the third operation on the third white card, including the result, and then press 'Enter'."
                             prep_cons.p_cons1(sistr)
                             ' 24 euros per metre times 10 m = 240; both factor orders are
@@ -143,7 +143,7 @@ Module Lesson17
             Case 6
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Complete the card with the answer."
                             'prepara la spiegazione scrivi
                             prep_cons.p_cons3(sistr, spieg_scrivi_etich_mezzo_t, 1)
@@ -162,7 +162,7 @@ Module Lesson17
             Case 7
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Complete the box with the second answer."
                             'prepara la spiegazione scrivi
                             prep_cons.p_cons3(sistr, spieg_scrivi_etich_mezzo_t, 1)
@@ -181,7 +181,7 @@ Module Lesson17
             Case 8
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "The problem is finished, you may proceed."
                             prep_cons.p_cons1(sistr)
                             attiva.att_niente()
@@ -200,7 +200,7 @@ Module Lesson17
             Case 1
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             'enunciato
                             Dim blc As String = "Solve this three‑step problem. Press 'Continue' to begin."
                             Dim op As String = ""
@@ -259,7 +259,7 @@ Module Lesson17
             Case 2
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Complete the data section by writing the number related to that item and the corresponding unit symbol."
                             prep_cons.p_cons3(sistr, spieg_scrivi, 2)
                             Dim b() = {1, 2, 3}
@@ -274,7 +274,7 @@ Module Lesson17
             Case 3
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Write the first operation (find the perimeter) with the result on the white card, and then press 'Enter'."
                             prep_cons.p_cons1(sistr)
                             ' 7 x 5 = 35 is the full perimeter; only this order is listed.
@@ -288,7 +288,7 @@ Module Lesson17
             Case 4
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Write the second operation with its result in the second white box and then press 'Enter'."
                             prep_cons.p_cons3(sistr, "", 3)
                             ' The opening is left unfenced: 35 - 2 = 33 m of mesh.
@@ -302,7 +302,7 @@ Module Lesson17
             Case 5
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Write the third operation on the third white card without the result, and then press 'Enter'."
                             prep_cons.p_cons3(sistr, "", 3)
                             ' The product is left out here because 211.2 is worked on the grid in
@@ -317,7 +317,7 @@ Module Lesson17
             Case 6
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Perform the operation on the grid (read the explanations beside it)."
                             prep_cons.p_cons3(sistr, spieg_operaz, 1)
                             Dim etich, pos_partenzax, pos_partenzay, liv_partenza, posizionesottolineatura
@@ -365,7 +365,7 @@ Module Lesson17
             Case 7
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Complete the card with the first answer."
                             Dim enuncspie As String = spieg_scrivi_etich_mezzo_t
                             prep_cons.p_cons3(sistr, enuncspie, 1)
@@ -397,7 +397,7 @@ Module Lesson17
             Case 8
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "Complete the box with the second answer."
                             'prepara la spiegazione scrivi
                             Dim enuncspie As String = spieg_scrivi_etich_mezzo_t
@@ -415,7 +415,7 @@ Module Lesson17
             Case 9
                 Select Case sotto_es
                     Case 1
-                        If ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                        If ExerciseGenerator.memorizza(, , , , , , , , , , , True) = "inizio" Then
                             Dim sistr As String = "The problem is finished, you may proceed."
                             prep_cons.p_cons1(sistr)
                             attiva.att_niente()

@@ -12,7 +12,7 @@ Module Lesson26
                         ' Setup for a step runs only when memorizza returns "inizio"; no other
                         ' value is handled, so in that case the step draws nothing at sotto_es =
                         ' 1.
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim t1 As Object = "Solve this three‑step problem. Press 'Continue' to begin."
                                 Dim tc As Object = ""
@@ -61,7 +61,7 @@ Module Lesson26
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Complete the data section by writing the number related to that item.", prep_testo.spieg_scrivi, 2)
                                 Dim in0 As Object = {1, 2, 3, 4}
@@ -76,7 +76,7 @@ Module Lesson26
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons1("Write the first operation (equivalence) on the white card and then press 'Enter'.")
                                 ' Both entries are identical because the unit conversion has only
@@ -90,7 +90,7 @@ Module Lesson26
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Write the second operation in the second white box without the result and then press 'Enter'.", "", 3)
                                 ' Subtraction has only one valid order, so only the trailing "="
@@ -104,7 +104,7 @@ Module Lesson26
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Do the operation on the grid (read the explanations beside it).", prep_testo.spieg_operaz, 1)
                                 ' The decimal mark rides on the units cell ("2.", "0.") so units
@@ -142,7 +142,7 @@ Module Lesson26
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 ' The upper bound 25 matches the 5 × 5 grid (dui × tri) drawn in
                                 ' step 5; if that grid changes size, this bound has to follow it.
@@ -178,7 +178,7 @@ Module Lesson26
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Carry out the operation on the grid (read the explanations beside it).", prep_testo.spieg_operaz, 1)
                                 ' 1.8 sits on row 2 and 75 on row 3, both right-aligned to columns
@@ -220,7 +220,7 @@ Module Lesson26
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 ' 49 matches the 7 × 7 grid (dui × tri) of step 7.
                                 LoopIndex = 1
@@ -258,7 +258,7 @@ Module Lesson26
             Case 9
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Complete the box with the second answer.", "Complete the answer by typing the appropriate characters. Every typing error is recorded. At the end, press 'Enter'.", 1)
                                 Dim r As Object = "135"
@@ -275,7 +275,7 @@ Module Lesson26
             Case 10
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons1("The problem is finished, you may proceed.")
                                 attiva.att_niente()
@@ -295,7 +295,7 @@ Module Lesson26
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 Dim t1 As Object = "Solve this three‑step problem. Press 'Continue' to begin."
                                 Dim tc As Object = ""
@@ -341,7 +341,7 @@ Module Lesson26
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Complete the data section by writing the number related to that item.", prep_testo.spieg_scrivi, 2)
                                 Dim in0 As Object = {1, 2, 3, 4}
@@ -354,7 +354,7 @@ Module Lesson26
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons1("Write the first operation with its result on the white card and then press 'Enter'.")
                                 ' Both addend orders are listed.
@@ -367,7 +367,7 @@ Module Lesson26
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Write the second operation in the second white box without the result and then press 'Enter'.", "", 3)
                                 Dim st As Object = {"750x34", "750x34=", "34x750", "34x750="}
@@ -379,7 +379,7 @@ Module Lesson26
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Carry out the operation on the grid (read the explanations beside it).", prep_testo.spieg_operaz, 1)
                                 Dim t1 As Object = {"7", "5", "0", "x", "3", "4", "="}
@@ -416,7 +416,7 @@ Module Lesson26
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 ' 56 matches the 8 × 7 grid (dui × tri) of step 5.
                                 LoopIndex = 1
@@ -450,7 +450,7 @@ Module Lesson26
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons3("Complete the card with the answer.", prep_testo.spieg_scrivi_etich_mezzo_t, 1)
                                 Dim r As Object = "25.5"
@@ -466,7 +466,7 @@ Module Lesson26
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case ExerciseGenerator.memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case ExerciseGenerator.memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 prep_cons.p_cons1("The problem is finished, you may proceed.")
                                 attiva.att_niente()

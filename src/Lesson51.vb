@@ -14,7 +14,7 @@ Module Lesson51
             If sotto_es = 1 Then
                 ' The drawing and the cards are set up only when memorizza returns "inizio". Any
                 ' other result leaves the screen as it is.
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
 
                     p_cons8("Measure the length of this line segment, knowing that each square on the grid measures 1 cm, and then complete the yellow card (see the instructions on the side).", 110, 12, 10, 1, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 2)
@@ -56,7 +56,7 @@ Module Lesson51
 
         ElseIf ActiveStep = 2 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Now the line segment has been divided into 4 equal parts, so each part is one quarter of the segment. Calculate the length of one quarter of the segment (you may count the squares, each measuring one centimetre) and complete the second card.", 100, 12, 10, 1, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 1)
                     p_reticolo4_bmp(20, 200, 20, 20, 10, 27, Color.Black, Brushes.Blue, 8, 1)
                     p_linea_spezz_2({40, 520}, {40, 40}, Color.Blue, 3)
@@ -81,7 +81,7 @@ Module Lesson51
 
         ElseIf ActiveStep = 3 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
                     p_cons8("Now calculate the length of three quarters of the line segment and complete the third card.", 100, 12, 10, 1, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 2)
                     ' Card 3 becomes visible in this step.
@@ -105,7 +105,7 @@ Module Lesson51
 
         ElseIf ActiveStep = 4 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Complete the fourth card.", 100, 12, 10, 1, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 2)
                     ' Card 4 becomes visible in this step.
                     Cards(4).Visible = True
@@ -137,7 +137,7 @@ Module Lesson51
 
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
 
                     p_cons8("Knowing that this line segment is 24 cm long, complete the sentences on the cards.", 110, 12, 10, 1, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 2)
@@ -185,7 +185,7 @@ Module Lesson51
 
         If ActiveStep = 1 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
 
                     p_cons8("Knowing that this line segment is 24 cm long, complete the sentences on the cards.", 110, 12, 10, 1, True, prep_testo.spieg_scrivi_tab_mezzo_t_6, 2)
@@ -234,7 +234,7 @@ Module Lesson51
 
 
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("This line segment is 24 cm long. Using the mouse, draw a line segment that is one third as long as the one shown (you must calculate one third of 24 to find out how long the new line segment should be). To draw a line segment, see the instructions on the side.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
                     p_foglio_dis_6(480, 560, 0, 111, Color.Transparent, True)
@@ -278,8 +278,8 @@ Module Lesson51
                 ' Both memorizza calls always run, because And does not short-circuit. The length
                 ' check happens only when the first call returns "ok" and the second returns
                 ' "mousedown".
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                        And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                        And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     ' The tolerance is under 5 screen units and is not scaled by rs. With rs = 1
                     ' and a target of 160, a length of 156 passes (4 < 5) and 155 fails.
                     If Math.Abs(li - varpsx) < 5 Then
@@ -310,14 +310,14 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 3 Then
 
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     ' This runs only when sub-step 3 is reached after a correct drawing.
                     fine()
                 End If
             End If
         ElseIf ActiveStep = 2 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Now draw a line segment that is one quarter the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
 
                     ' The pupil's previous segment is redrawn in black. Dividing x by rs and y by
@@ -338,8 +338,8 @@ Module Lesson51
                 ' One quarter is 120·rs, which is 6 cm when rs = 1.
                 varpsx = varCla_mm / 4
                 li = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(li - varpsx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
@@ -358,14 +358,14 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
 
         ElseIf ActiveStep = 3 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Now draw a line segment that is one sixth the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
                     p_segm_bmp(CLICCX(0) / rs, CLICCY(0) / FontScale, CLICCX(1) / rs, CLICCY(1) / FontScale, Color.Black, 3)
 
@@ -382,8 +382,8 @@ Module Lesson51
                 ' One sixth is 80·rs, which is 4 cm when rs = 1.
                 varpsx = varCla_mm / 6
                 li = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(li - varpsx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
@@ -403,14 +403,14 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
 
         ElseIf ActiveStep = 4 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Now draw a line segment that is two thirds the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
 
                     p_segm_bmp(CLICCX(0) / rs, CLICCY(0) / FontScale, CLICCX(1) / rs, CLICCY(1) / FontScale, Color.Black, 3)
@@ -428,8 +428,8 @@ Module Lesson51
                 ' Two thirds are 320·rs, which is 16 cm when rs = 1.
                 varpsx = varCla_mm * 2 / 3
                 li = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(li - varpsx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
@@ -449,13 +449,13 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
         ElseIf ActiveStep = 5 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Now draw a line segment that is three quarters the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
 
                     p_segm_bmp(CLICCX(0) / rs, CLICCY(0) / FontScale, CLICCX(1) / rs, CLICCY(1) / FontScale, Color.Black, 3)
@@ -473,8 +473,8 @@ Module Lesson51
                 ' Three quarters are 360·rs, which is 18 cm when rs = 1.
                 varpsx = varCla_mm * 3 / 4
                 li = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(li - varpsx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
@@ -494,7 +494,7 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
@@ -513,7 +513,7 @@ Module Lesson51
 
 
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     scarica_es()
                     p_cons8("This line segment is 12 cm long. Draw a line segment that is 4/3 the length of the one shown. Be careful: the new line segment will be longer than the one shown because 4/3 is an improper fraction.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
                     p_foglio_dis_6(480, 560, 0, 111, Color.Transparent, True)
@@ -546,8 +546,8 @@ Module Lesson51
                 varpszx = varCla_mmm * 4 / 3
                 liii = CLICCX(1) - CLICCX(0)
 
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                        And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                        And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     ' The same tolerance of under 5 units applies even though the targets here are
                     ' longer.
                     If Math.Abs(liii - varpszx) < 5 Then
@@ -571,13 +571,13 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 3 Then
 
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
         ElseIf ActiveStep = 2 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Draw a line segment that is 5/3 the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
 
                     p_segm_bmp(CLICCX(0) / rs, CLICCY(0) / FontScale, CLICCX(1) / rs, CLICCY(1) / FontScale, Color.Black, 3)
@@ -595,8 +595,8 @@ Module Lesson51
                 ' 5/3 of 240 is 400·rs, which is 20 cm when rs = 1.
                 varpszx = varCla_mmm * 5 / 3
                 liii = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(liii - varpszx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
@@ -615,14 +615,14 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
 
         ElseIf ActiveStep = 3 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Draw a line segment that is 7/4 the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
                     p_segm_bmp(CLICCX(0) / rs, CLICCY(0) / FontScale, CLICCX(1) / rs, CLICCY(1) / FontScale, Color.Black, 3)
 
@@ -639,8 +639,8 @@ Module Lesson51
                 ' 7/4 of 240 is 420·rs, which is 21 cm when rs = 1.
                 varpszx = varCla_mmm * 7 / 4
                 liii = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(liii - varpszx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
@@ -660,14 +660,14 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
 
         ElseIf ActiveStep = 4 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Draw a line segment that is 6/3 the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
 
                     p_segm_bmp(CLICCX(0) / rs, CLICCY(0) / FontScale, CLICCX(1) / rs, CLICCY(1) / FontScale, Color.Black, 3)
@@ -686,8 +686,8 @@ Module Lesson51
                 ' reference.
                 varpszx = varCla_mmm * 6 / 3
                 liii = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(liii - varpszx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
@@ -707,13 +707,13 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If
         ElseIf ActiveStep = 5 Then
             If sotto_es = 1 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     p_cons8("Draw a line segment that is 8/4 the length of the one shown.", 110, 12, 10, 1, True, prep_testo.spieg_segmento_ok, 2)
 
                     p_segm_bmp(CLICCX(0) / rs, CLICCY(0) / FontScale, CLICCX(1) / rs, CLICCY(1) / FontScale, Color.Black, 3)
@@ -732,8 +732,8 @@ Module Lesson51
                 ' through a different fraction.
                 varpszx = varCla_mmm * 8 / 4
                 liii = CLICCX(1) - CLICCX(0)
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "ok" _
-                    And memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing) = "mousedown" Then
+                If memorizza(, , , , , , , , , , , True) = "ok" _
+                    And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(liii - varpszx) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
@@ -753,7 +753,7 @@ Module Lesson51
 
                 End If
             ElseIf sotto_es = 3 Then
-                If memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing) = "inizio" Then
+                If memorizza(, , , , , , , , , , , True) = "inizio" Then
                     fine()
                 End If
             End If

@@ -8,7 +8,7 @@ Module Lesson56
                     Case 1
                         ' The setup below runs only when memorizza returns "inizio". Later
                         ' sub-steps go straight to the waiting routine.
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons8("Solve this two‑step problem. Press 'Continue' to begin.", 110, 18, 12, 9, True, "", 3)
@@ -33,7 +33,7 @@ Module Lesson56
             Case 2   'completamento Data
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
 
@@ -51,7 +51,7 @@ Module Lesson56
             Case 3   'prima operazione
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
 
@@ -72,7 +72,7 @@ Module Lesson56
 
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
@@ -94,7 +94,7 @@ Module Lesson56
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 ' Step 4 drew a 6 by 7 grid (6 × 7 = 42 cells), so all 42 are
@@ -128,7 +128,7 @@ Module Lesson56
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
@@ -149,7 +149,7 @@ Module Lesson56
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 ' Step 6 drew an 8 by 7 grid, so 8 × 7 = 56 cells are hidden here,
@@ -176,7 +176,7 @@ Module Lesson56
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons1("The problem is finished, you may proceed.")
@@ -197,7 +197,7 @@ Module Lesson56
 
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
 
@@ -224,7 +224,7 @@ Module Lesson56
             Case 2   'completamento Data
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons3("Complete the data section by writing the correct number for each item.", spieg_scrivi, 2)
@@ -238,7 +238,7 @@ Module Lesson56
             Case 3   'prima operazione
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons1("Write the first operation (conversion of units) in the white card and then press 'Enter'.")
@@ -254,7 +254,7 @@ Module Lesson56
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons3("Write the second operation in the second white box without the result and then press 'Enter'.", "", 3)
@@ -269,7 +269,7 @@ Module Lesson56
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
@@ -286,7 +286,7 @@ Module Lesson56
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 ' The 6 by 7 grid of step 5 takes 42 cells to hide.
@@ -317,7 +317,7 @@ Module Lesson56
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
 
                                 p_cons1("The problem is finished, you may proceed.")

@@ -7,7 +7,7 @@ Module Lesson57
                         ' memorizza is called on every pass of the step. The screen for this step
                         ' is built only when it returns "inizio"; any other value leaves the
                         ' screen as it is.
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons8("Solve this problem using three operations. Press 'Continue' to begin.", 90, 14, 12, 9, True, "", 3)
                                 p_rtb(120, 560, 0, 90, Color.Yellow, "probl_41", "f.i.n.e.41") 'testo problema
@@ -29,7 +29,7 @@ Module Lesson57
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Complete the data section by writing the correct number for each item.", spieg_scrivi, 2)
                                 att_scrivi_tab_t_3({"82.5m", "2/3"}, {1, 2}, Cards, True)
@@ -43,7 +43,7 @@ Module Lesson57
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons1("Write the first operation without the result in the white card and then press 'Enter'.")
                                 ' The list holds the same operation with and without a trailing
@@ -57,7 +57,7 @@ Module Lesson57
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
                                 ' The 11 and 6 here are repeated as the two arguments before the
@@ -74,7 +74,7 @@ Module Lesson57
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 LoopIndex = 1
                                 ' This loop hides the grid cells of step 4. That step passes 11
@@ -111,7 +111,7 @@ Module Lesson57
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
                                 p_operaz(310, 320, 30, 30, 6, 5, {"2", "7.", "5", "x", "2", "="}, {2, 3, 4, 5, 4, 5}, {2, 2, 2, 2, 3, 3}, {2}, {4}, {4}, 14, 1)
@@ -123,7 +123,7 @@ Module Lesson57
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 LoopIndex = 1
                                 ' The bound of 30 is the step 6 grid size, 6 x 5. It has to match
@@ -159,7 +159,7 @@ Module Lesson57
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
                                 p_operaz(310, 350, 30, 30, 8, 7, {"8", "2.", "5", "x", "5", "5", "="}, {4, 5, 6, 7, 5, 6, 7}, {2, 2, 2, 2, 3, 3, 3}, {3, 2}, {4, 6}, {5, 5}, 14, 1)
@@ -171,7 +171,7 @@ Module Lesson57
             Case 9
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 LoopIndex = 1
                                 ' This loop hides the 56 grid cells used by step 8. There,
@@ -212,7 +212,7 @@ Module Lesson57
             Case 10
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 ' Final step of the exercise. It only shows the closing message,
                                 ' and no input is checked.
@@ -229,7 +229,7 @@ Module Lesson57
             Case 1
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons8("Solve this problem using three operations. Press 'Continue' to begin.", 90, 14, 12, 9, True, "", 3)
                                 p_rtb(120, 560, 0, 90, Color.Yellow, "probl_42", "f.i.n.e.42") 'testo problema
@@ -247,7 +247,7 @@ Module Lesson57
             Case 2
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Complete the data section by writing the correct number for each item.", spieg_scrivi, 2)
                                 att_scrivi_tab_t_3({"25m", "280cm", "€12.5"}, {1, 2, 3}, Cards, True)
@@ -258,7 +258,7 @@ Module Lesson57
             Case 3
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons1("Write the first operation (unit conversion) in the white card and then press 'Enter'.")
                                 ' The conversion is 280 cm / 100 = 2.8 m, needed so that both
@@ -272,7 +272,7 @@ Module Lesson57
             Case 4
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Write the second operation in the second white box without the result and then press 'Enter'.", "", 3)
                                 att_scrivi_etich_mult_t2_3({"25x2.8", "25x2.8=", "2.8x25", "2.8x25="}, 2, True)
@@ -284,7 +284,7 @@ Module Lesson57
             Case 5
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
                                 p_operaz(310, 320, 30, 30, 6, 7, {"2", "5", "x", "2.", "8", "="}, {3, 4, 5, 3, 4, 5}, {2, 2, 2, 3, 3, 3}, {2, 2}, {4, 6}, {4, 3}, 14, 1)
@@ -296,7 +296,7 @@ Module Lesson57
             Case 6
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 LoopIndex = 1
                                 ' The bound of 42 is the step 5 grid size, 6 x 7. It has to match
@@ -330,7 +330,7 @@ Module Lesson57
             Case 7
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons3("Work out the calculation on the grid paper (read the explanations on the side).", spieg_operaz, 1)
                                 ' 12.5 x 70 is laid out on a 7 by 5 grid. The clearing loop of
@@ -344,7 +344,7 @@ Module Lesson57
             Case 8
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 LoopIndex = 1
                                 ' The bound of 35 is the step 7 grid size, 7 x 5. It has to match
@@ -380,7 +380,7 @@ Module Lesson57
             Case 9
                 Select Case sotto_es
                     Case 1
-                        Select Case memorizza(Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+                        Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
                                 p_cons1("The problem is finished, you may proceed.")
                                 att_niente()
