@@ -10,9 +10,7 @@ Partial Module ScreenPreparer
         memorizza("inizio")
         entrata.ritorno()
     End Sub
-End Module
 
-Partial Module ScreenPreparer
     ''' <summary>Lays out a screen that is not a lesson: its text, Continue and Return shown or not.</summary>
     Sub apri_schermata(ByVal testo As String, ByVal continua As Boolean, ByVal ritorno_visibile As Boolean)
         scarica_tutto()
