@@ -112,28 +112,28 @@ Module Lesson07
                                 ' The symbol, first-position and row arrays are read together, one
                                 ' entry per symbol, so they keep equal lengths.
                                 Dim ars1 = {"4", "2", "-", "2", "4", "="}
-                                Dim arr1 = {2, 3, 4, 2, 3, 4}
-                                Dim arc = {2, 2, 2, 3, 3, 3}
+                                Dim colonne = {2, 3, 4, 2, 3, 4}
+                                Dim righe = {2, 2, 2, 3, 3, 3}
                                 Dim corr1 = {2}
                                 Dim corr2 = {4}
                                 Dim corc = {3}
-                                Dim ris = 1
+                                Dim tipo = 1
                                 Dim cifre_d = 5
                                 Dim cifre_r = 5
                                 Dim a_r = 18
 
-                                p_operaz(300, 400, 30, 30, cifre_d, cifre_r, ars1, arr1, arc, corr1, corr2, corc, a_r, ris)
+                                p_operaz(300, 400, 30, 30, cifre_d, cifre_r, ars1, colonne, righe, corr1, corr2, corc, a_r, tipo)
 
                                 Dim ris_0 = "Write the result"
                                 ' The result 18 is listed units digit first: 8 at position 3 under
                                 ' the 2 and 4, then 1 at position 2 under the tens.
                                 Dim arsr = {"8", "1"}
-                                Dim arrr = {3, 2}
-                                Dim arcr = {4, 4}
+                                Dim colonne_r = {3, 2}
+                                Dim righe_r = {4, 4}
                                 Dim cor2r = {5}
                                 Dim ris_r = {ris_0}
                                 Dim cor2rc(0) As Integer
-                                att_operaz(arsr, arrr, arcr, cor2r, ris_r, cor2rc, cifre_d, cifre_r, ris)
+                                att_operaz(arsr, colonne_r, righe_r, cor2r, ris_r, cor2rc, cifre_d, cifre_r, tipo)
 
                         End Select
                     Case > 1 : att_operaz(0, 0, 0, 0, 0, 0, 0, 0, 0)
@@ -190,29 +190,29 @@ Module Lesson07
                                 ' 37 sits one position further right than 42 - 24 did, which
                                 ' leaves room for the four-digit partial row.
                                 Dim ars1 = {"3", "7", "x", "1", "8", "="}
-                                Dim arr1 = {3, 4, 5, 3, 4, 5}
-                                Dim arc = {2, 2, 2, 3, 3, 3}
+                                Dim colonne = {3, 4, 5, 3, 4, 5}
+                                Dim righe = {2, 2, 2, 3, 3, 3}
                                 Dim corr1 = {3, 2}
                                 Dim corr2 = {4, 6}
                                 Dim corc = {3, 3}
-                                Dim ris = 1
+                                Dim tipo = 1
                                 Dim cifre_d = 7
                                 Dim cifre_r = 7
                                 Dim a_r = 18
 
-                                p_operaz(330, 320, 30, 30, cifre_d, cifre_r, ars1, arr1, arc, corr1, corr2, corc, a_r, ris)
+                                p_operaz(330, 320, 30, 30, cifre_d, cifre_r, ars1, colonne, righe, corr1, corr2, corc, a_r, tipo)
 
                                 Dim ris_0 = "Write the result"
                                 ' Rows 4 to 6 of the grid, read against the first array from the
                                 ' right: 296 (37 x 8), then 370 with "-" holding the units place
                                 ' (37 x 10), then 666 (296 + 370).
                                 Dim arsr = {"6", "9", "2", "-", "7", "3", "6", "6", "6"}
-                                Dim arrr = {4, 3, 2, 4, 3, 2, 4, 3, 2}
-                                Dim arcr = {4, 4, 4, 5, 5, 5, 6, 6, 6}
+                                Dim colonne_r = {4, 3, 2, 4, 3, 2, 4, 3, 2}
+                                Dim righe_r = {4, 4, 4, 5, 5, 5, 6, 6, 6}
                                 Dim cor2r = {6}
                                 Dim ris_r = {ris_0}
                                 Dim cor2rc(0) As Integer
-                                att_operaz_2(arsr, arrr, arcr, cor2r, ris_r, cor2rc, cifre_d, cifre_r, ris)
+                                att_operaz_2(arsr, colonne_r, righe_r, cor2r, ris_r, cor2rc, cifre_d, cifre_r, tipo)
 
                         End Select
 
@@ -371,28 +371,28 @@ Module Lesson07
                                 ' entry, both at position 3, so the decimal points line up and
                                 ' 17.5 and 4.5 add column by column.
                                 Dim ars1 = {"1", "7.", "5", "+", "4.", "5", "="}
-                                Dim arr1 = {2, 3, 4, 5, 3, 4, 5}
-                                Dim arc = {2, 2, 2, 2, 3, 3, 3}
+                                Dim colonne = {2, 3, 4, 5, 3, 4, 5}
+                                Dim righe = {2, 2, 2, 2, 3, 3, 3}
                                 Dim corr1 = {2}
                                 Dim corr2 = {4}
                                 Dim corc = {4}
-                                Dim ris = 1
+                                Dim tipo = 1
                                 Dim cifre_d = 6
                                 Dim cifre_r = 5
                                 Dim a_r = 14
 
-                                p_operaz(300, 400, 30, 30, cifre_d, cifre_r, ars1, arr1, arc, corr1, corr2, corc, a_r, ris)
+                                p_operaz(300, 400, 30, 30, cifre_d, cifre_r, ars1, colonne, righe, corr1, corr2, corc, a_r, tipo)
 
                                 Dim ris_0 = "Write the result"
                                 ' The result 22.0 is listed units first, and its decimal point is
                                 ' its own entry at position 3, under the operands' points.
                                 Dim arsr = {"0", "2", "2", "."}
-                                Dim arrr = {4, 3, 2, 3}
-                                Dim arcr = {4, 4, 4, 4}
+                                Dim colonne_r = {4, 3, 2, 3}
+                                Dim righe_r = {4, 4, 4, 4}
                                 Dim cor2r(0) As Integer
                                 Dim ris_r = {ris_0}
                                 Dim cor2rc(0) As Integer
-                                att_operaz_virgola(arsr, arrr, arcr, cor2r, ris_r, cor2rc, cifre_d, cifre_r, ris)
+                                att_operaz_virgola(arsr, colonne_r, righe_r, cor2r, ris_r, cor2rc, cifre_d, cifre_r, tipo)
 
                         End Select
                     Case > 1 : att_operaz_virgola(0, 0, 0, 0, 0, 0, 0, 0, 0)
@@ -441,29 +441,29 @@ Module Lesson07
                                 Dim sc1 = "Carry out the operation on the grid (read the explanations beside it)."
                                 p_cons3(sc1, spieg_operaz, 1)
                                 Dim ars1 = {"2", "2", "x", "7", "5", "="}
-                                Dim arr1 = {4, 5, 6, 4, 5, 6}
-                                Dim arc = {2, 2, 2, 3, 3, 3}
+                                Dim colonne = {4, 5, 6, 4, 5, 6}
+                                Dim righe = {2, 2, 2, 3, 3, 3}
                                 Dim corr1 = {3, 2}
                                 Dim corr2 = {4, 6}
                                 Dim corc = {4, 4}
-                                Dim ris = 1
+                                Dim tipo = 1
                                 Dim cifre_d = 7
                                 Dim cifre_r = 7
                                 Dim a_r = 14
 
-                                p_operaz(330, 320, 30, 30, cifre_d, cifre_r, ars1, arr1, arc, corr1, corr2, corc, a_r, ris)
+                                p_operaz(330, 320, 30, 30, cifre_d, cifre_r, ars1, colonne, righe, corr1, corr2, corc, a_r, tipo)
 
                                 Dim ris_0 = "Write the result"
                                 ' Rows 4 to 6 of the grid, read against the first array from the
                                 ' right: 110 (22 x 5), then 1540 with "-" holding the units place
                                 ' (22 x 70), then 1650 (110 + 1540).
                                 Dim arsr = {"0", "1", "1", "-", "4", "5", "1", "0", "5", "6", "1"}
-                                Dim arrr = {5, 4, 3, 5, 4, 3, 2, 5, 4, 3, 2}
-                                Dim arcr = {4, 4, 4, 5, 5, 5, 5, 6, 6, 6, 6}
+                                Dim colonne_r = {5, 4, 3, 5, 4, 3, 2, 5, 4, 3, 2}
+                                Dim righe_r = {4, 4, 4, 5, 5, 5, 5, 6, 6, 6, 6}
                                 Dim cor2r = {7}
                                 Dim ris_r = {ris_0}
                                 Dim cor2rc(0) As Integer
-                                att_operaz_virgola(arsr, arrr, arcr, cor2r, ris_r, cor2rc, cifre_d, cifre_r, ris)
+                                att_operaz_virgola(arsr, colonne_r, righe_r, cor2r, ris_r, cor2rc, cifre_d, cifre_r, tipo)
 
                         End Select
 
@@ -550,12 +550,11 @@ Module Lesson07
     End Sub
 
     Sub inizio()
-        Dim nak As Boolean = True
-        ' Case 0 matches a Visible of False. Case nak matches True, which resets n_intervento and
+        ' Case 0 matches a Visible of False. Case True resets n_intervento and
         ' unloads before redispatching.
         Select Case MainForm.rit.Visible
             Case 0 : p_schermo()
-            Case nak : n_intervento = 0 : scarica_tutto() : ritorno()
+            Case True : n_intervento = 0 : scarica_tutto() : ritorno()
         End Select
     End Sub
 
