@@ -10,11 +10,11 @@ Module Lesson01
                 Select Case sotto_es 'select sotto_es caso per caso
                     'sottoeser
                     Case 1
-                        Dim k As Object = memorizza(, , , , , , , , , , , True)
-                        Dim k1 As Object = memorizza(, , , , , , , , , , , , , True)
+                        Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                        Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
                         ' Drawing happens only when memorizza returns "inizio"; any other value
                         ' leaves this sub-step as it is.
-                        Select Case k
+                        Select Case tag
                             Case "inizio"
                                 scarica_es()
                                 If ActiveStep = 1 Then t = "Color 12/10 of a circle and then press 'Enter'. "
@@ -81,9 +81,9 @@ Module Lesson01
                 Select Case sotto_es 'select sotto_es caso per caso
                     'sottoeser
                     Case 1
-                        Dim b As Object = memorizza(, , , , , , , , , , , True)
-                        Dim b1 As Object = memorizza(, , , , , , , , , , , , , True)
-                        Select Case b
+                        Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                        Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                        Select Case tag
                             Case "inizio"
                                 scarica_es()
                                 If ActiveStep = 1 Then t = "The number you see written on the label is a mixed number because it is made up of a whole number and a fractional number. Color the indicated amount and then press 'Enter'."
@@ -130,8 +130,8 @@ Module Lesson01
                                 l = Color.Black
                                 p_misto_l2(e, f, c, d, h, i, j, k, l)
                                 'var cerchi sett
-                                Dim kk1 As Object = {140, 420, 140, 420}
-                                Dim kk2 As Object = {100, 100, 250, 250}
+                                Dim centri_x As Object = {140, 420, 140, 420}
+                                Dim centri_y As Object = {100, 100, 250, 250}
                                 z = 50
                                 ab = Choose(ActiveStep, 10, 10, 10, 10, 10, 10, 10, 10)
                                 ' Each target is the whole part times 10 plus the numerator. Step
@@ -140,7 +140,7 @@ Module Lesson01
                                 bb = Choose(ActiveStep, 12, 15, 23, 29, 5, 31, 17, 39)
                                 cb = 0
                                 db = True
-                                att_cerchi_sett(kk1, kk2, z, ab, bb, cb, db)
+                                att_cerchi_sett(centri_x, centri_y, z, ab, bb, cb, db)
                         End Select
                     Case Is > 1
                         att_cerchi_sett(0, 0, 0, 0, 0, 0, 0)
@@ -152,15 +152,15 @@ Module Lesson01
     ''' number.
     ''' </summary>
     Private Sub esercizio03()
-        Dim t, a, c, d, e, f, g, g2, h, q, r, s, u, v, w, x, y, z, ab, bb, nn1, ff1, ff2 As Object
+        Dim t, a, c, d, e, f, g, g2, h, q, r, s, u, v, w, x, y, z, ab, bb, numeratore, posizioni, risposte As Object
         Select Case ActiveStep 'select numero eser caso per caso
             Case 1, 2, 3, 4, 5, 6, 7, 8
                 Select Case sotto_es 'select sotto_es caso per caso
                     'sottoeser
                     Case 1
-                        Dim b As Object = memorizza(, , , , , , , , , , , True)
-                        Dim b1 As Object = memorizza(, , , , , , , , , , , , , True)
-                        Select Case b
+                        Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                        Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                        Select Case tag
                             Case "inizio"
                                 scarica_es()
                                 If ActiveStep = 1 Then t = "Complete the yellow label by indicating, with a mixed number, the quantity represented by the drawing. After writing the numerator, press 'Enter' to move to the denominator."
@@ -230,10 +230,10 @@ Module Lesson01
                                     t7_t(LoopIndex).BorderStyle = 0
                                 Next
                                 'att scrivi tab
-                                nn1 = Choose(ActiveStep, "2", "5", "7", "9", "7", "9", "1", "6")
-                                ff1 = {1, 2}
-                                ff2 = {nn1, "10"}
-                                att_scrivi_tab_t_3b(ff2, ff1, t7_t, True)
+                                numeratore = Choose(ActiveStep, "2", "5", "7", "9", "7", "9", "1", "6")
+                                posizioni = {1, 2}
+                                risposte = {numeratore, "10"}
+                                att_scrivi_tab_t_3b(risposte, posizioni, t7_t, True)
                         End Select
                     Case Is > 1
                         att_scrivi_tab_t_3b(0, 0, 0, 0)
@@ -250,9 +250,9 @@ Module Lesson01
                 Select Case sotto_es 'select sotto_es caso per caso
                     'sottoeser
                     Case 1
-                        Dim b As Object = memorizza(, , , , , , , , , , , True)
-                        Dim b1 As Object = memorizza(, , , , , , , , , , , , , True)
-                        Select Case b
+                        Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                        Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                        Select Case tag
                             Case "inizio"
                                 scarica_es()
                                 ' The step 1 text mentions one whole and 7 tenths, which matches
@@ -320,15 +320,15 @@ Module Lesson01
     ''' Exercise 5: the pupil types the decimal shown by the coloured circles.
     ''' </summary>
     Private Sub esercizio05()
-        Dim t, a, c, d, e, f, g, h, r, s, x, y, z, ab, bb, n1, ff1, ff2 As Object
+        Dim t, a, c, d, e, f, g, h, r, s, x, y, z, ab, bb, decimale, posizioni, risposte As Object
         Select Case ActiveStep 'select numero eser caso per caso
             Case 1, 2, 3, 4, 5, 6, 7, 8
                 Select Case sotto_es 'select sotto_es caso per caso
                     'sottoeser
                     Case 1
-                        Dim b As Object = memorizza(, , , , , , , , , , , True)
-                        Dim b1 As Object = memorizza(, , , , , , , , , , , , , True)
-                        Select Case b
+                        Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                        Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                        Select Case tag
                             Case "inizio"
                                 scarica_es()
                                 If ActiveStep = 1 Then t = "Write the quantity represented by the drawing using a decimal number."
@@ -375,10 +375,10 @@ Module Lesson01
                                     t8_t(LoopIndex).BringToFront
                                 Next
                                 'att scrivi tab
-                                n1 = Choose(ActiveStep, "1.5", "0.6", "1.5", "3.8", "0.3", "0.7", "3.1", "3.2")
-                                ff1 = {1}
-                                ff2 = {n1}
-                                att_scrivi_tab_t_3b(ff2, ff1, t8_t, True)
+                                decimale = Choose(ActiveStep, "1.5", "0.6", "1.5", "3.8", "0.3", "0.7", "3.1", "3.2")
+                                posizioni = {1}
+                                risposte = {decimale}
+                                att_scrivi_tab_t_3b(risposte, posizioni, t8_t, True)
                         End Select
                     Case Is > 1
                         att_scrivi_tab_t_3b(0, 0, 0, 0)
