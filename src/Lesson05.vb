@@ -13,9 +13,9 @@ Module Lesson05
                 Dim st = memorizza(, , , , , , , , , , , True)
                 If st = "inizio" Then
                     Dim frase = "Read the problem and answer the 3 questions with yes/no. After each answer, press 'Enter'."
-                    Dim ris = spieg_scrivi_tab_mezzo_t_6
+                    Dim spieg = spieg_scrivi_tab_mezzo_t_6
                     ' This final 3 has the same count as the three questions below.
-                    p_cons8(frase, 80, 14, 12, 1, True, ris, 3)
+                    p_cons8(frase, 80, 14, 12, 1, True, spieg, 3)
 
                     Dim dg, fn As String
                     dg = "probl_01"
@@ -39,8 +39,8 @@ Module Lesson05
                     ' already passed to p_l2_7 keep their values of 20 and 100.
                     nx_t = {150}
                     vy_t = {30}
-                    ' The 3 passed here matches the three entries in fr3, ris_opz, nr_r, pzz and
-                    ' dx_r. Change them together when the number of questions changes.
+                    ' The 3 passed here matches the three entries in fr3, ris_opz, nr_r, code and
+                    ' punti. Change them together when the number of questions changes.
                     Dim nx_trans2 = calc_posx(205, 68, 3, 1)
                     Dim vy_trans2 = calc_posy(420, 38, 3, 1)
 
@@ -64,10 +64,10 @@ Module Lesson05
                     ' They are lowercase "yes"/"no" strings, which are the key for problem 1.
                     Dim ris_opz As String() = {r1, r2, r3}
                     Dim nr_r As Integer() = {1, 2, 3}
-                    Dim pzz As String() = {"", "", ""}
-                    Dim dx_r As Integer() = {2, 2, 2}
+                    Dim code As String() = {"", "", ""}
+                    Dim punti As Integer() = {2, 2, 2}
 
-                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, pzz, dx_r, True)
+                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, code, punti, True)
                 End If
             ElseIf sotto_es > 1 Then
                 ' This branch is reached on every sub-step after the first. It passes only zeros,
@@ -87,8 +87,8 @@ Module Lesson05
                 Dim st = memorizza(, , , , , , , , , , , True)
                 If st = "inizio" Then
                     Dim frase = "Read the problem and answer the 3 questions with yes/no. After each answer, press 'Enter'. (This problem is almost the same as the previous one: only the 'and' has changed into an 'or'.)"
-                    Dim ris = spieg_scrivi_tab_mezzo_t_6
-                    p_cons8(frase, 80, 14, 12, 1, True, ris, 3)
+                    Dim spieg = spieg_scrivi_tab_mezzo_t_6
+                    p_cons8(frase, 80, 14, 12, 1, True, spieg, 3)
 
                     Dim dg, fn As String
                     dg = "probl_02"
@@ -129,10 +129,10 @@ Module Lesson05
                     ' The key for problem 2 is yes, yes, yes.
                     Dim ris_opz As String() = {r1, r2, r3}
                     Dim nr_r As Integer() = {1, 2, 3}
-                    Dim pzz As String() = {"", "", ""}
-                    Dim dx_r As Integer() = {2, 2, 2}
+                    Dim code As String() = {"", "", ""}
+                    Dim punti As Integer() = {2, 2, 2}
 
-                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, pzz, dx_r, True)
+                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, code, punti, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -148,8 +148,8 @@ Module Lesson05
                 Dim st = memorizza(, , , , , , , , , , , True)
                 If st = "inizio" Then
                     Dim frase = "Read the problem and answer the 3 questions with yes/no."
-                    Dim ris = spieg_scrivi_tab_mezzo_t_6
-                    p_cons8(frase, 80, 14, 12, 1, True, ris, 3)
+                    Dim spieg = spieg_scrivi_tab_mezzo_t_6
+                    p_cons8(frase, 80, 14, 12, 1, True, spieg, 3)
 
                     Dim dg, fn As String
                     dg = "probl_03"
@@ -190,10 +190,10 @@ Module Lesson05
                     ' The key for problem 3 is no, no, yes.
                     Dim ris_opz As String() = {r1, r2, r3}
                     Dim nr_r As Integer() = {1, 2, 3}
-                    Dim pzz As String() = {"", "", ""}
-                    Dim dx_r As Integer() = {2, 2, 2}
+                    Dim code As String() = {"", "", ""}
+                    Dim punti As Integer() = {2, 2, 2}
 
-                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, pzz, dx_r, True)
+                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, code, punti, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -209,8 +209,8 @@ Module Lesson05
                 Dim st = memorizza(, , , , , , , , , , , True)
                 If st = "inizio" Then
                     Dim frase = "Read the problem and answer the 3 questions with yes/no. After each answer press 'Enter'. (This problem is almost the same as the previous one: only the 'and' has changed into an 'or'.)"
-                    Dim ris = spieg_scrivi_tab_mezzo_t_6
-                    p_cons8(frase, 80, 14, 12, 1, True, ris, 3)
+                    Dim spieg = spieg_scrivi_tab_mezzo_t_6
+                    p_cons8(frase, 80, 14, 12, 1, True, spieg, 3)
 
                     Dim dg, fn As String
                     dg = "probl_04"
@@ -251,10 +251,10 @@ Module Lesson05
                     ' The key for problem 4 is yes, yes, no.
                     Dim ris_opz As String() = {r1, r2, r3}
                     Dim nr_r As Integer() = {1, 2, 3}
-                    Dim pzz As String() = {"", "", ""}
-                    Dim dx_r As Integer() = {2, 2, 2}
+                    Dim code As String() = {"", "", ""}
+                    Dim punti As Integer() = {2, 2, 2}
 
-                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, pzz, dx_r, True)
+                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, code, punti, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -270,8 +270,8 @@ Module Lesson05
                 Dim st = memorizza(, , , , , , , , , , , True)
                 If st = "inizio" Then
                     Dim frase = "Read the problem and answer the 3 questions with yes/no."
-                    Dim ris = spieg_scrivi_tab_mezzo_t_6
-                    p_cons8(frase, 80, 14, 12, 1, True, ris, 3)
+                    Dim spieg = spieg_scrivi_tab_mezzo_t_6
+                    p_cons8(frase, 80, 14, 12, 1, True, spieg, 3)
 
                     Dim dg, fn As String
                     dg = "probl_05"
@@ -312,10 +312,10 @@ Module Lesson05
                     ' The key for problem 5 is no, yes, no, which is the same as problem 1.
                     Dim ris_opz As String() = {r1, r2, r3}
                     Dim nr_r As Integer() = {1, 2, 3}
-                    Dim pzz As String() = {"", "", ""}
-                    Dim dx_r As Integer() = {2, 2, 2}
+                    Dim code As String() = {"", "", ""}
+                    Dim punti As Integer() = {2, 2, 2}
 
-                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, pzz, dx_r, True)
+                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, code, punti, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
@@ -331,8 +331,8 @@ Module Lesson05
                 Dim st = memorizza(, , , , , , , , , , , True)
                 If st = "inizio" Then
                     Dim frase = "Read the problem and answer the 3 questions with yes/no. After each answer press 'Enter'. (This problem is almost the same as the previous one: only the 'and' has changed into an 'or'.)"
-                    Dim ris = spieg_scrivi_tab_mezzo_t_6
-                    p_cons8(frase, 80, 14, 12, 1, True, ris, 3)
+                    Dim spieg = spieg_scrivi_tab_mezzo_t_6
+                    p_cons8(frase, 80, 14, 12, 1, True, spieg, 3)
 
                     Dim dg, fn As String
                     dg = "probl_06"
@@ -373,10 +373,10 @@ Module Lesson05
                     ' The key for problem 6 is yes, yes, no, which is the same as problem 4.
                     Dim ris_opz As String() = {r1, r2, r3}
                     Dim nr_r As Integer() = {1, 2, 3}
-                    Dim pzz As String() = {"", "", ""}
-                    Dim dx_r As Integer() = {2, 2, 2}
+                    Dim code As String() = {"", "", ""}
+                    Dim punti As Integer() = {2, 2, 2}
 
-                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, pzz, dx_r, True)
+                    att_scrivi_tab_mezzo_t_6(ris_opz, nr_r, Cards, code, punti, True)
                 End If
             ElseIf sotto_es > 1 Then
                 att_scrivi_tab_mezzo_t_6(0, 0, 0, 0, 0, 0)
