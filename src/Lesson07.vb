@@ -109,7 +109,7 @@ Module Lesson07
                             Case "inizio"
                                 Dim sc1 = "Carry out the operation on the grid (read the explanations beside it)."
                                 p_cons3(sc1, spieg_operaz, 1)
-                                ' The symbol, first-position and row arrays are read together, one
+                                ' The symbol, column and row arrays are read together, one
                                 ' entry per symbol, so they keep equal lengths.
                                 Dim ars1 = {"4", "2", "-", "2", "4", "="}
                                 Dim colonne = {2, 3, 4, 2, 3, 4}
