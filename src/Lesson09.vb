@@ -292,7 +292,7 @@ Module Lesson09
                             cls_back = {Color.Yellow}
                             ' The label size scales with FontScale: at 1 it is 18 points, at 1.5
                             ' it is 27.
-                            sty_s = {New Font("arial", CSng(18 * FontScale), FontStyle.Bold)}
+                            sty_s = {New Font("arial", 18 * FontScale, FontStyle.Bold)}
                             spx = {300}
                             spy = {40}
                             wd = {130} 'larghezza
@@ -579,7 +579,7 @@ Module Lesson09
 
                             cls = {Color.Black}
                             cls_back = {Color.Yellow}
-                            sty_s = {New Font("arial", CSng(18 * FontScale), FontStyle.Bold)}
+                            sty_s = {New Font("arial", 18 * FontScale, FontStyle.Bold)}
                             spx = {300}
                             spy = {40}
                             wd = {130} 'larghezza
