@@ -40,14 +40,12 @@ Module Lesson09
                             p_im2(px, py, imm3, marg, sott_x) 'prevede scala
 
                             pt(15).visible = False
-                            Dim x15
-                            x15 = 15
                             Dim ris As Object
                             ' The prompt states how many triangles belong in the subset (2 here),
                             ' so the size of ris and that number must change together. The same
                             ' pairing holds in exercises 2, 3, 7 and 8 (6, 6, 4 and 6).
                             ris = {7, 14}
-                            att_spost_im_ins1_ok3(ris, x15)
+                            att_spost_im_ins1_ok3(ris, 15)
                         End If
 
 
@@ -90,11 +88,9 @@ Module Lesson09
                             p_im2(px, py, imm3, marg, sott_x) 'prevede scala
 
                             pt(15).visible = False
-                            Dim x15
-                            x15 = 15
                             Dim ris As Object
                             ris = {4, 5, 6, 11, 12, 13}
-                            att_spost_im_ins1_ok3(ris, x15)
+                            att_spost_im_ins1_ok3(ris, 15)
                         End If
 
 
@@ -134,11 +130,9 @@ Module Lesson09
                             p_im2(px, py, imm3, marg, sott_x) 'prevede scala
 
                             pt(15).visible = False
-                            Dim x15
-                            x15 = 15
                             Dim ris As Object
                             ris = {1, 2, 3, 8, 9, 10}
-                            att_spost_im_ins1_ok3(ris, x15)
+                            att_spost_im_ins1_ok3(ris, 15)
                         End If
 
 
@@ -346,11 +340,9 @@ Module Lesson09
                             p_im2(px, py, imm3, marg, sott_x) 'prevede scala
 
                             pt(15).visible = False
-                            Dim x15
-                            x15 = 15
                             Dim ris As Object
                             ris = {2, 6, 9, 13}
-                            att_spost_im_ins1_ok3(ris, x15)
+                            att_spost_im_ins1_ok3(ris, 15)
                         End If
 
 
@@ -390,11 +382,9 @@ Module Lesson09
                             p_im2(px, py, imm3, marg, sott_x) 'prevede scala
 
                             pt(15).visible = False
-                            Dim x15
-                            x15 = 15
                             Dim ris As Object
                             ris = {3, 5, 10, 12}
-                            att_spost_im_ins1_ok3(ris, x15)
+                            att_spost_im_ins1_ok3(ris, 15)
                         End If
 
 
@@ -434,11 +424,9 @@ Module Lesson09
                             p_im2(px, py, imm3, marg, sott_x) 'prevede scala
 
                             pt(15).visible = False
-                            Dim x15
-                            x15 = 15
                             Dim ris As Object
                             ris = {1, 4, 7, 8, 11, 14}
-                            att_spost_im_ins1_ok3(ris, x15)
+                            att_spost_im_ins1_ok3(ris, 15)
                         End If
 
 
