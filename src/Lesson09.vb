@@ -33,11 +33,11 @@ Module Lesson09
                             Dim px, py
                             px = calc_posx(5, 118, 3, 5)
                             py = calc_posy(400, 90, 3, 5)
-                            Dim marg() As Double
+                            Dim scala() As Double
                             Dim imm3() As Integer
-                            marg = {1.2}
+                            scala = {1.2}
                             imm3 = {403, 404, 405, 406, 407, 408, 409, 410, 411, 412, 413, 414, 415, 416, 417}
-                            p_im2(px, py, imm3, marg, sott_x) 'prevede scala
+                            p_im2(px, py, imm3, scala, sott_x) 'prevede scala
 
                             pt(15).visible = False
                             Dim ris As Object
@@ -81,11 +81,11 @@ Module Lesson09
                             Dim px, py
                             px = calc_posx(5, 118, 3, 5)
                             py = calc_posy(400, 90, 3, 5)
-                            Dim marg() As Double
+                            Dim scala() As Double
                             Dim imm3() As Integer
-                            marg = {1.2}
+                            scala = {1.2}
                             imm3 = {403, 404, 405, 406, 407, 408, 409, 410, 411, 412, 413, 414, 415, 416, 403}
-                            p_im2(px, py, imm3, marg, sott_x) 'prevede scala
+                            p_im2(px, py, imm3, scala, sott_x) 'prevede scala
 
                             pt(15).visible = False
                             Dim ris As Object
@@ -123,11 +123,11 @@ Module Lesson09
                             Dim px, py
                             px = calc_posx(5, 118, 3, 5)
                             py = calc_posy(400, 90, 3, 5)
-                            Dim marg() As Double
+                            Dim scala() As Double
                             Dim imm3() As Integer
-                            marg = {1.2}
+                            scala = {1.2}
                             imm3 = {403, 404, 405, 406, 407, 408, 409, 410, 411, 412, 413, 414, 415, 416, 403}
-                            p_im2(px, py, imm3, marg, sott_x) 'prevede scala
+                            p_im2(px, py, imm3, scala, sott_x) 'prevede scala
 
                             pt(15).visible = False
                             Dim ris As Object
@@ -158,11 +158,11 @@ Module Lesson09
                 Select Case sotto_es 'eserc= 4
                     Case 1
                         Dim txt_testo21, sizet, txt_em1
-                        Dim imm()
-                        Dim sott_x(0) As Integer
+                        Dim posx()
+                        Dim posy(0) As Integer
                         Dim img_argomento()
                         Dim sott_im() As Integer
-                        Dim marg() As Double
+                        Dim scala() As Double
                         Dim testo1()
 
                         sizet = memorizza(, , , , , , , , , , , True)
@@ -189,11 +189,11 @@ Module Lesson09
                             ' 130); steps 2 to 5 share 170. px is reassigned further down for the
                             ' choice column, so this value only places the image.
                             px = Choose(ActiveStep, 210, 170, 170, 170, 170, 130) 'choose
-                            imm = {px}
-                            sott_x = {370}
-                            marg = {0.4}
+                            posx = {px}
+                            posy = {370}
+                            scala = {0.4}
                             img_argomento = {Choose(ActiveStep, 471, 472, 473, 474, 475, 476)} 'choose
-                            p_im2(imm, sott_x, img_argomento, marg, sott_im)
+                            p_im2(posx, posy, img_argomento, scala, sott_im)
 
 
                             Dim c1, c2, c3
@@ -247,12 +247,12 @@ Module Lesson09
                 Select Case sotto_es 'eserc= 5
                     Case 1
                         Dim txt_testo31, sizet, txt_em1
-                        Dim imm()
-                        Dim sott_x(0) As Integer
+                        Dim posx()
+                        Dim posy(0) As Integer
                         Dim px
                         Dim img_argomento()
                         Dim sott_im() As Integer
-                        Dim marg() As Double
+                        Dim scala() As Double
                         Dim spx() As Integer, spy() As Integer, wd() As Integer
 
                         sizet = memorizza(, , , , , , , , , , , True)
@@ -269,11 +269,11 @@ Module Lesson09
                             ReDim sott_im(0)
 
                             px = Choose(ActiveStep, 210, 170, 170, 170, 170, 130) 'choose
-                            imm = {px}
-                            sott_x = {370}
-                            marg = {0.4}
+                            posx = {px}
+                            posy = {370}
+                            scala = {0.4}
                             img_argomento = {Choose(ActiveStep, 471, 472, 473, 474, 475, 476)} 'choose
-                            p_im2(imm, sott_x, img_argomento, marg, sott_im)
+                            p_im2(posx, posy, img_argomento, scala, sott_im)
 
 
                             'put text
@@ -333,11 +333,11 @@ Module Lesson09
                             Dim px, py
                             px = calc_posx(5, 118, 3, 5)
                             py = calc_posy(400, 90, 3, 5)
-                            Dim marg() As Double
+                            Dim scala() As Double
                             Dim imm3() As Integer
-                            marg = {1.2}
+                            scala = {1.2}
                             imm3 = {403, 404, 405, 406, 407, 408, 409, 410, 411, 412, 413, 414, 415, 416, 417}
-                            p_im2(px, py, imm3, marg, sott_x) 'prevede scala
+                            p_im2(px, py, imm3, scala, sott_x) 'prevede scala
 
                             pt(15).visible = False
                             Dim ris As Object
@@ -375,11 +375,11 @@ Module Lesson09
                             Dim px, py
                             px = calc_posx(5, 118, 3, 5)
                             py = calc_posy(400, 90, 3, 5)
-                            Dim marg() As Double
+                            Dim scala() As Double
                             Dim imm3() As Integer
-                            marg = {1.2}
+                            scala = {1.2}
                             imm3 = {403, 404, 405, 406, 407, 408, 409, 410, 411, 412, 413, 414, 415, 416, 417}
-                            p_im2(px, py, imm3, marg, sott_x) 'prevede scala
+                            p_im2(px, py, imm3, scala, sott_x) 'prevede scala
 
                             pt(15).visible = False
                             Dim ris As Object
@@ -417,11 +417,11 @@ Module Lesson09
                             Dim px, py
                             px = calc_posx(5, 118, 3, 5)
                             py = calc_posy(400, 90, 3, 5)
-                            Dim marg() As Double
+                            Dim scala() As Double
                             Dim imm3() As Integer
-                            marg = {1.2}
+                            scala = {1.2}
                             imm3 = {403, 404, 405, 406, 407, 408, 409, 410, 411, 412, 413, 414, 415, 416, 417}
-                            p_im2(px, py, imm3, marg, sott_x) 'prevede scala
+                            p_im2(px, py, imm3, scala, sott_x) 'prevede scala
 
                             pt(15).visible = False
                             Dim ris As Object
@@ -445,11 +445,11 @@ Module Lesson09
                 Select Case sotto_es 'eserc= 9
                     Case 1
                         Dim txt_testo41, sizet, txt_em1
-                        Dim imm()
-                        Dim sott_x(0) As Integer
+                        Dim posx()
+                        Dim posy(0) As Integer
                         Dim img_argomento()
                         Dim sott_im() As Integer
-                        Dim marg() As Double
+                        Dim scala() As Double
                         Dim testo1()
 
                         sizet = memorizza(, , , , , , , , , , , True)
@@ -473,15 +473,15 @@ Module Lesson09
                             ReDim sott_im(0)
 
                             px = Choose(ActiveStep, 210, 170, 170, 170, 170, 130) 'choose
-                            imm = {px}
-                            sott_x = {370}
-                            marg = {0.4}
+                            posx = {px}
+                            posy = {370}
+                            scala = {0.4}
                             ' The images come in a different order from exercise 10, so the
                             ' answers below follow this list, not the step number. Per image they
                             ' agree with exercise 10: 472 right, 474 obtuse, and 473, 475 and 476
                             ' acute.
                             img_argomento = {Choose(ActiveStep, 473, 475, 472, 476, 475, 474)} 'choose
-                            p_im2(imm, sott_x, img_argomento, marg, sott_im)
+                            p_im2(posx, posy, img_argomento, scala, sott_im)
 
 
                             Dim c1, c2, c3
@@ -529,12 +529,12 @@ Module Lesson09
                 Select Case sotto_es 'eserc= 10
                     Case 1
                         Dim txt_testo51, sizet, txt_em1
-                        Dim imm()
-                        Dim sott_x(0) As Integer
+                        Dim posx()
+                        Dim posy(0) As Integer
                         Dim px
                         Dim img_argomento()
                         Dim sott_im() As Integer
-                        Dim marg() As Double
+                        Dim scala() As Double
                         Dim spx() As Integer, spy() As Integer, wd() As Integer
 
                         sizet = memorizza(, , , , , , , , , , , True)
@@ -552,11 +552,11 @@ Module Lesson09
                             ReDim sott_im(0)
 
                             px = Choose(ActiveStep, 210, 170, 170, 170, 170, 130) 'choose
-                            imm = {px}
-                            sott_x = {370}
-                            marg = {0.4}
+                            posx = {px}
+                            posy = {370}
+                            scala = {0.4}
                             img_argomento = {Choose(ActiveStep, 471, 472, 473, 474, 475, 476)} 'choose
-                            p_im2(imm, sott_x, img_argomento, marg, sott_im)
+                            p_im2(posx, posy, img_argomento, scala, sott_im)
 
 
                             'put text
