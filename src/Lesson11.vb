@@ -312,17 +312,17 @@ Module Lesson11
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 12, 10, 3, True, a2, 1)
 
-                            Dim testo_tx, npos_x_tx, npos_y_tx, co_tx, ft_tx, ty, tx
+                            Dim testo_tx, npos_x_tx, npos_y_tx, co_tx, ft_tx, largh_tx, altez_tx
                             '*************************************
-                            ty = {200}
-                            tx = {45}
+                            largh_tx = {200}
+                            altez_tx = {45}
                             ' 10 by 1 matches the ten entries of testo_tx, one row per division.
                             npos_x_tx = calc_posx(150, 50, 10, 1)
                             npos_y_tx = calc_posy(130, 40, 10, 1)
                             co_tx = {Color.Yellow}
                             testo_tx = {"120:10=12", "1350:10=", "450:10=", "1650:10=", "400:10=", "700:10=", "4500:10=", "14500:10=", "100:10=", "2000:10="}
                             ft_tx = 14
-                            p_t_7(tx, ty, npos_x_tx, npos_y_tx, testo_tx, ft_tx, co_tx)
+                            p_t_7(altez_tx, largh_tx, npos_x_tx, npos_y_tx, testo_tx, ft_tx, co_tx)
 
                             ' Positions start at 2 because row 1, "120:10=12", is already filled
                             ' in as the worked example. Each answer is the row's dividend without
@@ -694,16 +694,16 @@ Module Lesson11
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 12, 10, 3, True, a2, 1)
 
-                            Dim testo_tx, npos_x_tx, npos_y_tx, co_tx, ft_tx, ty, tx
+                            Dim testo_tx, npos_x_tx, npos_y_tx, co_tx, ft_tx, largh_tx, altez_tx
                             '*************************************
-                            ty = {200}
-                            tx = {35}
+                            largh_tx = {200}
+                            altez_tx = {35}
                             npos_x_tx = calc_posx(150, 50, 10, 1)
                             npos_y_tx = calc_posy(130, 40, 10, 1)
                             co_tx = {Color.Yellow}
                             testo_tx = {"125:10=12.5", "1357:10=", "456:10=", "1652:10=", "403:10=", "705:10=", "4506:10=", "14507:10=", "3:10=", "7:10="}
                             ft_tx = 14
-                            p_t_7(tx, ty, npos_x_tx, npos_y_tx, testo_tx, ft_tx, co_tx)
+                            p_t_7(altez_tx, largh_tx, npos_x_tx, npos_y_tx, testo_tx, ft_tx, co_tx)
 
                             ' Rows 9 and 10 ("3:10=", "7:10=") are not asked here. Step 2 asks for
                             ' them after explaining the leading zero: 3 ÷ 10 = 0.3.
@@ -1095,16 +1095,16 @@ Module Lesson11
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 12, 10, 3, True, a2, 1)
 
-                            Dim testo_tx, npos_x_tx, npos_y_tx, co_tx, ft_tx, ty, tx
+                            Dim testo_tx, npos_x_tx, npos_y_tx, co_tx, ft_tx, largh_tx, altez_tx
                             '*************************************
-                            ty = {200}
-                            tx = {35}
+                            largh_tx = {200}
+                            altez_tx = {35}
                             npos_x_tx = calc_posx(150, 50, 10, 1)
                             npos_y_tx = calc_posy(130, 40, 10, 1)
                             co_tx = {Color.Yellow}
                             testo_tx = {"12.5:10=1.25", "135.7:10=", "45.6:10=", "165.2:10=", "40.3:10=", "70.5:10=", "450.6:10=", "1450.7:10=", "2.3:10=", "0.7:10="}
                             ft_tx = 14
-                            p_t_7(tx, ty, npos_x_tx, npos_y_tx, testo_tx, ft_tx, co_tx)
+                            p_t_7(altez_tx, largh_tx, npos_x_tx, npos_y_tx, testo_tx, ft_tx, co_tx)
 
                             ' Rows 9 and 10 need extra leading zeros and are asked in steps 2 and
                             ' 3. Each answer here moves the dot one place left and keeps any zero
