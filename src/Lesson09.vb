@@ -253,7 +253,7 @@ Module Lesson09
                         Dim img_argomento()
                         Dim sott_im() As Integer
                         Dim scala() As Double
-                        Dim spx() As Integer, spy() As Integer, wd() As Integer
+                        Dim largh_t() As Integer, altez_t() As Integer, posx_t() As Integer
 
                         sizet = memorizza(, , , , , , , , , , , True)
                         If sizet = "inizio" Then
@@ -277,7 +277,7 @@ Module Lesson09
 
 
                             'put text
-                            Dim sx
+                            Dim posy_t
                             Dim cls As Color()
                             Dim cls_back As Color()
                             Dim sty_s As Font()
@@ -287,11 +287,11 @@ Module Lesson09
                             ' The label size scales with FontScale: at 1 it is 18 points, at 1.5
                             ' it is 27.
                             sty_s = {New Font("arial", 18 * FontScale, FontStyle.Bold)}
-                            spx = {300}
-                            spy = {40}
-                            wd = {130} 'larghezza
-                            sx = {400}
-                            p_t(spy, spx, {"Triangle "}, wd, sx, cls_back, cls, sty_s) 'put text triangle
+                            largh_t = {300}
+                            altez_t = {40}
+                            posx_t = {130}
+                            posy_t = {400}
+                            p_t(altez_t, largh_t, {"Triangle "}, posx_t, posy_t, cls_back, cls, sty_s) 'put text triangle
 
 
                             Dim _list_txt(0)
@@ -535,7 +535,7 @@ Module Lesson09
                         Dim img_argomento()
                         Dim sott_im() As Integer
                         Dim scala() As Double
-                        Dim spx() As Integer, spy() As Integer, wd() As Integer
+                        Dim largh_t() As Integer, altez_t() As Integer, posx_t() As Integer
 
                         sizet = memorizza(, , , , , , , , , , , True)
                         If sizet = "inizio" Then
@@ -560,7 +560,7 @@ Module Lesson09
 
 
                             'put text
-                            Dim sx
+                            Dim posy_t
                             Dim cls As Color()
                             Dim cls_back As Color()
                             Dim sty_s As Font()
@@ -568,11 +568,11 @@ Module Lesson09
                             cls = {Color.Black}
                             cls_back = {Color.Yellow}
                             sty_s = {New Font("arial", 18 * FontScale, FontStyle.Bold)}
-                            spx = {300}
-                            spy = {40}
-                            wd = {130} 'larghezza
-                            sx = {400}
-                            p_t(spy, spx, {"Triangle "}, wd, sx, cls_back, cls, sty_s) 'put text triangle
+                            largh_t = {300}
+                            altez_t = {40}
+                            posx_t = {130}
+                            posy_t = {400}
+                            p_t(altez_t, largh_t, {"Triangle "}, posx_t, posy_t, cls_back, cls, sty_s) 'put text triangle
 
 
                             Dim _list_txt(0)
