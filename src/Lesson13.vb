@@ -291,12 +291,12 @@ Module Lesson13
 
 
     Public Sub inizio()
-        Dim ris As Boolean
+        Dim rit_visibile As Boolean
         ' The visibility of MainForm.rit selects the branch. When it is hidden, the screen is
         ' prepared. When it is shown, n_intervento is reset and everything is unloaded before the
         ' current exercise is shown again.
-        ris = MainForm.rit.Visible
-        Select Case ris
+        rit_visibile = MainForm.rit.Visible
+        Select Case rit_visibile
             Case Is = False
                 Call p_schermo()
             Case Is = True
