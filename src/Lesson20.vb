@@ -761,9 +761,8 @@ Module Lesson20
                     If ActiveStep = 4 Then testo = {"Area = 13 squares"}
                     Dim px() As Integer = {120}
                     Dim py() As Integer = {480}
-                    ' The font size scales with FontScale. CSng is needed because the Font
-                    ' constructor takes a Single size.
-                    Dim fonts() As Font = {New Font("Arial", CSng(24 * FontScale), FontStyle.Bold)}
+                    ' The font size scales with FontScale.
+                    Dim fonts() As Font = {New Font("Arial", 24 * FontScale, FontStyle.Bold)}
                     Dim ali() As Integer = {1}
                     ' Dim ang(0) gives one element, left at 0, so the label is drawn with angle 0.
                     Dim ang(0) As Integer
