@@ -62,22 +62,19 @@ Module Lesson20
                     Dim cola() As Color = {Color.Yellow}
                     p_t_7(q_04, q_03, x, y, st_1_3, 12, cola)
 
-                    Dim col_e() As String
+                    Dim risposte() As String
                     ' These are the expected answers in question order. Each one equals h × n of
                     ' its figure: 4×3 = 12, 5×3 = 15, 3×6 = 18. If a figure's h or n changes, its
                     ' entry here must change with it.
-                    col_e = {"12", "15", "18"}
+                    risposte = {"12", "15", "18"}
 
-                    ' et_a, tec and tip carry one entry per question, in the same order as st_1_3
-                    ' and col_e.
-                    Dim et_a() As Integer = {1, 2, 3}
+                    ' posizioni, code and punti carry one entry per question, in the same order as
+                    ' st_1_3 and risposte.
+                    Dim posizioni() As Integer = {1, 2, 3}
 
-                    ' spieg_1 is reused here. It first held the explanation passed to p_cons8 and
-                    ' now holds Cards for the answer table.
-                    spieg_1 = Cards
-                    Dim tec() As String = {"", "", ""}
-                    Dim tip() As Integer = {2, 2, 2}
-                    att_scrivi_tab_mezzo_t_6(col_e, et_a, spieg_1, tec, tip, True)
+                    Dim code() As String = {"", "", ""}
+                    Dim punti() As Integer = {2, 2, 2}
+                    att_scrivi_tab_mezzo_t_6(risposte, posizioni, Cards, code, punti, True)
                 End If
 
             ElseIf sotto_es > 1 Then
@@ -395,17 +392,16 @@ Module Lesson20
                     Dim cola() As Color = {Color.Yellow}
                     p_t_7(q_04, q_03, x, y, st_1_3, 12, cola)
 
-                    Dim col_e() As String
+                    Dim risposte() As String
                     ' These answers follow the same rule as exercise 1: 4×3 = 12, 5×3 = 15, 3×6 =
                     ' 18, in the order of the questions.
-                    col_e = {"12", "15", "18"}
+                    risposte = {"12", "15", "18"}
 
-                    Dim et_a() As Integer = {1, 2, 3}
+                    Dim posizioni() As Integer = {1, 2, 3}
 
-                    spieg_1 = Cards
-                    Dim tec() As String = {"", "", ""}
-                    Dim tip() As Integer = {2, 2, 2}
-                    att_scrivi_tab_mezzo_t_6(col_e, et_a, spieg_1, tec, tip, True)
+                    Dim code() As String = {"", "", ""}
+                    Dim punti() As Integer = {2, 2, 2}
+                    att_scrivi_tab_mezzo_t_6(risposte, posizioni, Cards, code, punti, True)
                 End If
 
             ElseIf sotto_es > 1 Then
@@ -697,15 +693,15 @@ Module Lesson20
                     ' does.
                     MainForm.KeyPreview = True
 
-                    ' variab1 and variab2 repeat the h and n of the rectangle just drawn (3 and
+                    ' n_colonne and n_righe repeat the h and n of the rectangle just drawn (3 and
                     ' 2). Change them together with h and n.
-                    Dim variab1 As Object = 3
-                    Dim variab2 As Object = 2
+                    Dim n_colonne As Object = 3
+                    Dim n_righe As Object = 2
                     ' The targets for steps 1 to 4 are 12, 24, 18 and 36, in the same order as the
                     ' st_1 texts above. The rectangle starts at 3×2 = 6 squares, so every target
                     ' is larger than the start.
-                    Dim variab3 As Object = Choose(ActiveStep, 12, 24, 18, 36)
-                    att_ingr_rettangolo_ok(variab1, variab2, variab3)
+                    Dim area_obiettivo As Object = Choose(ActiveStep, 12, 24, 18, 36)
+                    att_ingr_rettangolo_ok(n_colonne, n_righe, area_obiettivo)
 
                 End If
 
@@ -764,22 +760,22 @@ Module Lesson20
                     ' The font size scales with FontScale.
                     Dim fonts() As Font = {New Font("Arial", 24 * FontScale, FontStyle.Bold)}
                     Dim ali() As Integer = {1}
-                    ' Dim ang(0) gives one element, left at 0, so the label is drawn with angle 0.
-                    Dim ang(0) As Integer
+                    ' Dim bordo(0) gives one element, left at 0, so the label is drawn without a frame.
+                    Dim bordo(0) As Integer
                     Dim col_c() As Color = {Color.Black}
                     Dim col_s() As Color = {Color.Transparent}
-                    p_l1_11(x, y, testo, px, py, fonts, ali, ang, col_c, col_s)
+                    p_l1_11(x, y, testo, px, py, fonts, ali, bordo, col_c, col_s)
                     ' Refresh repaints the form at once, so the label shows before
                     ' att_ingr_rettangolo_ok runs.
                     MainForm.Refresh()
 
-                    Dim variab1 As Object = 3
-                    Dim variab2 As Object = 2
+                    Dim n_colonne As Object = 3
+                    Dim n_righe As Object = 2
                     ' These targets must match the labels written above for the same step: 28, 25,
                     ' 7, 13. 7 and 13 are prime, so the only rectangles with those areas are a
                     ' single row or column. 25 allows only 5×5 or 1×25.
-                    Dim variab3 As Object = Choose(ActiveStep, 28, 25, 7, 13)
-                    att_ingr_rettangolo_ok(variab1, variab2, variab3)
+                    Dim area_obiettivo As Object = Choose(ActiveStep, 28, 25, 7, 13)
+                    att_ingr_rettangolo_ok(n_colonne, n_righe, area_obiettivo)
 
                 End If
 
@@ -797,14 +793,14 @@ Module Lesson20
 
     End Sub
     Public Sub inizio()
-        Dim vb1 As Boolean = True
+        Dim vero As Boolean = True
         ' When rit is hidden, the screen is prepared from scratch. When it is visible,
         ' n_intervento is reset, everything is unloaded and the current exercise is rebuilt
         ' through ritorno.
-        Dim va1 As Boolean = MainForm.rit.Visible
-        If va1 = False Then
+        Dim visibile As Boolean = MainForm.rit.Visible
+        If visibile = False Then
             ScreenPreparer.p_schermo()
-        ElseIf va1 = vb1 Then
+        ElseIf visibile = vero Then
             n_intervento = 0
             ExerciseGenerator.scarica_tutto()
             ritorno()
