@@ -24,11 +24,11 @@ Module Lesson17
                             Dim didima As Integer() = New Integer(0) {}
                             ' One image is placed. didima above has one element, not zero, because
                             ' New Integer(0) {} sets upper bound 0.
-                            Dim lim1() As Integer = {310}
-                            Dim lim2() As Integer = {370}
+                            Dim posx() As Integer = {310}
+                            Dim posy() As Integer = {370}
                             Dim amp() As Double = {0.9}
-                            Dim lato() As Integer = {419}
-                            prep_imm.p_im2(lim1, lim2, lato, amp, didima)
+                            Dim immagini() As Integer = {419}
+                            prep_imm.p_im2(posx, posy, immagini, amp, didima)
                             '----------------------------------------------------------------------------------------------------------------------------------
                             ' prepara tabelle
                             Dim ta_0_b As String = "Base of the triangle =  "
@@ -59,8 +59,8 @@ Module Lesson17
                             posp = {399, 434, 469}
                             colori = {Color.White}
                             testipro = {"", "", ""}
-                            Dim mezzo As Integer = 14
-                            prep_tx.p_t2_7(litoprov, icoprov, numtproprov, posp, colori, testipro, mezzo)
+                            Dim dim_carattere As Integer = 14
+                            prep_tx.p_t2_7(litoprov, icoprov, numtproprov, posp, colori, testipro, dim_carattere)
                             '--------------------------------------------------------------
                             litoprov = {100}
                             icoprov = {20}
@@ -70,8 +70,8 @@ Module Lesson17
                             posp = {230, 380, 520}
                             colori = {Color.LightCyan}
                             testipro = {"Data", "Operations", "Answer"}
-                            mezzo = 10
-                            prep_la.p_l2_7(icoprov, litoprov, numtproprov, posp, testipro, mezzo, colori)
+                            dim_carattere = 10
+                            prep_la.p_l2_7(icoprov, litoprov, numtproprov, posp, testipro, dim_carattere, colori)
                             attiva.att_niente()
                         End If
                     Case Is > 1
@@ -211,11 +211,11 @@ Module Lesson17
                             '-------------------------------------------------------------------------------------------------------------------------------
                             'immagini 
                             Dim didima As Integer() = New Integer(0) {}
-                            Dim lim1() As Integer = {310}
-                            Dim lim2() As Integer = {380}
+                            Dim posx() As Integer = {310}
+                            Dim posy() As Integer = {380}
                             Dim amp() As Double = {0.8}
-                            Dim lato() As Integer = {420}
-                            prep_imm.p_im2(lim1, lim2, lato, amp, didima)
+                            Dim immagini() As Integer = {420}
+                            prep_imm.p_im2(posx, posy, immagini, amp, didima)
                             '----------------------------------------------------------------------------------------------------------------------------------
                             ' prepara tabelle
                             Dim ta_0_b As String = "Opening = "
@@ -240,8 +240,8 @@ Module Lesson17
                             posp = {399, 434, 469}
                             colori = {Color.White}
                             testipro = {"", "", ""}
-                            Dim mezzo As Integer = 14
-                            prep_tx.p_t2_7(litoprov, icoprov, numtproprov, posp, colori, testipro, mezzo)
+                            Dim dim_carattere As Integer = 14
+                            prep_tx.p_t2_7(litoprov, icoprov, numtproprov, posp, colori, testipro, dim_carattere)
                             '--------------------------------------------------------------
                             litoprov = {100}
                             icoprov = {20}
@@ -249,8 +249,8 @@ Module Lesson17
                             posp = {230, 380, 520}
                             colori = {Color.LightCyan}
                             testipro = {"Data", "Operations", "Answer"}
-                            mezzo = 10
-                            prep_la.p_l2_7(icoprov, litoprov, numtproprov, posp, testipro, mezzo, colori)
+                            dim_carattere = 10
+                            prep_la.p_l2_7(icoprov, litoprov, numtproprov, posp, testipro, dim_carattere, colori)
                             attiva.att_niente()
                         End If
                     Case Is > 1
@@ -329,14 +329,14 @@ Module Lesson17
                             pos_partenzay = {2, 2, 2, 3, 3, 3}
                             posizionesottolineatura = {3, 2} 'prima colonna e poi riga. primo parametro della x. variabile da incrementare nel ciclo
                             liv_partenza = {4, 6} 'primo parametro di y
-                            Dim poszero = {3, 4}
-                            Dim fretta As Integer = 1
-                            Dim coloresottolineatura = 12
-                            Dim xxx As Integer = 7
-                            Dim yyy As Integer = 7
-                            ' xxx, yyy (both 7) and fretta are passed again to att_operaz_virgola
+                            Dim lunghezze = {3, 4}
+                            Dim tipo As Integer = 1
+                            Dim dim_carattere = 12
+                            Dim n_colonne As Integer = 7
+                            Dim n_righe As Integer = 7
+                            ' n_colonne, n_righe (both 7) and tipo are passed again to att_operaz_virgola
                             ' below, so change them in both calls together.
-                            prep_operaz.p_operaz(300, 380, 25, 25, xxx, yyy, etich, pos_partenzax, pos_partenzay, posizionesottolineatura, liv_partenza, poszero, coloresottolineatura, fretta)
+                            prep_operaz.p_operaz(300, 380, 25, 25, n_colonne, n_righe, etich, pos_partenzax, pos_partenzay, posizionesottolineatura, liv_partenza, lunghezze, dim_carattere, tipo)
 
                             Dim spiega_operaz As String = "Write the result"
                             ' Result cells of 64 x 33, each row listed from the units column
@@ -351,11 +351,11 @@ Module Lesson17
                             pos_partenzax = {5, 4, 3, 5, 4, 3, 2, 5, 4, 3, 2, 4}
                             'qui e sotto le righe back
                             pos_partenzay = {4, 4, 4, 5, 5, 5, 5, 6, 6, 6, 6, 6}
-                            Dim spiega_operaz_x, spiega_operaz_y, pos_op
-                            spiega_operaz_x = {7}
-                            spiega_operaz_y = {spiega_operaz}
-                            pos_op = {0}
-                            attiva.att_operaz_virgola(etich, pos_partenzax, pos_partenzay, spiega_operaz_x, spiega_operaz_y, pos_op, xxx, yyy, fretta)
+                            Dim linee_a, messaggi, messaggi_a
+                            linee_a = {7}
+                            messaggi = {spiega_operaz}
+                            messaggi_a = {0}
+                            attiva.att_operaz_virgola(etich, pos_partenzax, pos_partenzay, linee_a, messaggi, messaggi_a, n_colonne, n_righe, tipo)
                         End If
                     Case Is > 1
                         ' Later substeps pass zeros for all nine arguments; the cell data goes in
