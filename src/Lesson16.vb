@@ -30,28 +30,28 @@ Module Lesson16
                                 ' Font throws ArgumentException when the size is 0 or less, so
                                 ' FontScale must be positive.
                                 Dim fo_test() As Font = {New Font("arial", 12 * FontScale, FontStyle.Bold)}
-                                ' x_match, dimc and xmat hold one entry per label in myString,
+                                ' larghezze, posx and posy hold one entry per label in testi,
                                 ' five here for a0 to a4. A new label needs an entry in each.
-                                Dim x_match() As Integer = {300, 300, 300, 550, 550} 'Colonna
-                                Dim y_match() As Integer = {28}
-                                Dim dimc As Integer() = {1, 1, 1, 1, 1} 'Numero di caratteri per ogni riga.
-                                Dim xmat() As Integer = {250, 280, 310, 540, 570}
+                                Dim larghezze() As Integer = {300, 300, 300, 550, 550} 'Colonna
+                                Dim altezze() As Integer = {28}
+                                Dim posx As Integer() = {1, 1, 1, 1, 1} 'Numero di caratteri per ogni riga.
+                                Dim posy() As Integer = {250, 280, 310, 540, 570}
                                 Dim cl_matxt() As Color = {Color.Yellow}
-                                Dim myString(4) As Object
-                                myString(0) = a0 : myString(1) = a1 : myString(2) = a2 : myString(3) = a3 : myString(4) = a4
-                                p_t(y_match, x_match, myString, dimc, xmat, cl_matxt, cl_test, fo_test)
+                                Dim testi(4) As Object
+                                testi(0) = a0 : testi(1) = a1 : testi(2) = a2 : testi(3) = a3 : testi(4) = a4
+                                p_t(altezze, larghezze, testi, posx, posy, cl_matxt, cl_test, fo_test)
                                 'Scrive i numeri del testo.
-                                x_match = {250} : y_match = {30} : dimc = {1, 1} : xmat = {419, 454}
+                                larghezze = {250} : altezze = {30} : posx = {1, 1} : posy = {419, 454}
                                 cl_matxt = {Color.White}
-                                myString = {"", ""} : Dim d19 As Integer = 14
+                                testi = {"", ""}
                                 'TIPO_9
-                                p_t2_7(x_match, y_match, dimc, xmat, cl_matxt, myString, d19)
+                                p_t2_7(larghezze, altezze, posx, posy, cl_matxt, testi, 14)
                                 'ELENCO: p_t2_7 - p_ln2_7 - p_l2_7 - p_t3_8 - p_l3_8 - p_t 
-                                x_match = {100} : y_match = {20} : dimc = {1, 1, 1} : xmat = {230, 400, 520}
+                                larghezze = {100} : altezze = {20} : posx = {1, 1, 1} : posy = {230, 400, 520}
                                 cl_matxt = {Color.LightCyan}
-                                myString = {"Data", "Operations", "Answers"} : Dim d6 As Integer = 10
+                                testi = {"Data", "Operations", "Answers"}
                                 'tipo_13
-                                p_l2_7(y_match, x_match, dimc, xmat, myString, d6, cl_matxt)
+                                p_l2_7(altezze, larghezze, posx, posy, testi, 10, cl_matxt)
                                 att_niente()
 
                             Case ""
@@ -147,17 +147,17 @@ Module Lesson16
                             Case "inizio"
                                 Dim st As String = "Complete the box with the first answer." : Dim st1 = spieg_scrivi_etich_mezzo_t : p_cons3(st, st1, 1)
 
-                                Dim myString As String = "100" : Dim myString1 As String = " meters."
+                                Dim risposta As String = "100" : Dim coda As String = " meters."
                                 ' 100 is written with the " meters." tail of the perimeter
                                 ' sentence a3.
-                                att_scrivi_etich_mezzo_t(myString, Cards(4), myString1, 7, True)
+                                att_scrivi_etich_mezzo_t(risposta, Cards(4), coda, 7, True)
                         End Select
                     Case Is > 1
 
                         ' Unlike most steps, later sub-steps repeat the full arguments. A change
                         ' to the answer or its unit text must be made in both branches.
-                        Dim myString As String = "100" : Dim myString1 As String = " meters."
-                        att_scrivi_etich_mezzo_t(myString, Cards(4), myString1, 7, True)
+                        Dim risposta As String = "100" : Dim coda As String = " meters."
+                        att_scrivi_etich_mezzo_t(risposta, Cards(4), coda, 7, True)
 
                 End Select
             Case 6
@@ -167,14 +167,14 @@ Module Lesson16
                             Case "inizio"
                                 Dim st As String = "Complete the box with the second answer." : Dim st1 = spieg_scrivi_etich_mezzo_t : p_cons3(st, st1, 1)
 
-                                Dim myString As String = "97" : Dim myString1 As String = " meters of wire mesh."
+                                Dim risposta As String = "97" : Dim coda As String = " meters of wire mesh."
                                 ' 97 is written with the tail of the wire mesh sentence a4.
-                                att_scrivi_etich_mezzo_t(myString, Cards(5), myString1, 7, True)
+                                att_scrivi_etich_mezzo_t(risposta, Cards(5), coda, 7, True)
                         End Select
                     Case Is > 1
                         ' Must stay equal to the sub-step 1 call above.
-                        Dim myString As String = "97" : Dim myString1 As String = " meters of wire mesh."
-                        att_scrivi_etich_mezzo_t(myString, Cards(5), myString1, 7, True)
+                        Dim risposta As String = "97" : Dim coda As String = " meters of wire mesh."
+                        att_scrivi_etich_mezzo_t(risposta, Cards(5), coda, 7, True)
 
                 End Select
 
@@ -210,8 +210,8 @@ Module Lesson16
                             Case "inizio"
                                 'TIPO_15 b_rtb6x
                                 Dim st3 As String = "Solve this two‑step problem. Press 'Continue' to begin."
-                                Dim ucase As String = ""
-                                p_cons8(st3, 110, 18, 12, 9, True, ucase, 3)
+                                Dim spieg As String = ""
+                                p_cons8(st3, 110, 18, 12, 9, True, spieg, 3)
                                 prep_rtbox.p_rtb(120, 560, 0, 90, Color.Yellow, "probl_16", "f.i.n.e.16")
 
                                 'TIPO_9 a_im2x 
@@ -221,31 +221,31 @@ Module Lesson16
 
                                 Dim h_tx() As Integer = {250, 250, 250, 550}
                                 Dim v_tx() As Integer = {28}
-                                Dim d_tx() As Integer = {1, 1, 1, 1}
-                                Dim x_tx() As Integer = {250, 280, 310, 540}
+                                Dim posx() As Integer = {1, 1, 1, 1}
+                                Dim posy() As Integer = {250, 280, 310, 540}
                                 'TIPO_10
                                 Dim clr_tx() As Color = {Color.Yellow}
                                 Dim st_tx(3) As Object
                                 st_tx(0) = "Opening = " : st_tx(1) = "Side = " : st_tx(2) = "Profit from 1 kg of bread = " : st_tx(3) = "To fence the square, you need ....... meters of wire mesh."
                                 Dim cl_tx() As Color = {Color.Black}
                                 Dim fo_tx(0) As Font : fo_tx(0) = New Font("arial", 12 * FontScale, FontStyle.Bold)
-                                p_t(v_tx, h_tx, st_tx, d_tx, x_tx, clr_tx, cl_tx, fo_tx)
+                                p_t(v_tx, h_tx, st_tx, posx, posy, clr_tx, cl_tx, fo_tx)
 
                                 'Rendere invisibile il secondo valore
                                 Cards(3).Visible = False
 
                                 'TIPO_10 a_t1_1x t2_t3sx p_t3_1x
-                                h_tx = {250} : v_tx = {30} : d_tx = {1, 1} : x_tx = {419, 454} : clr_tx = {Color.White}
+                                h_tx = {250} : v_tx = {30} : posx = {1, 1} : posy = {419, 454} : clr_tx = {Color.White}
                                 st_tx = {"", ""}
                                 Dim sc As Integer = 14
                                 'TIPO_9
-                                p_t2_7(h_tx, v_tx, d_tx, x_tx, clr_tx, st_tx, sc)
+                                p_t2_7(h_tx, v_tx, posx, posy, clr_tx, st_tx, sc)
 
                                 'TIPO_13
-                                h_tx = {100} : v_tx = {20} : d_tx = {1, 1, 1} : x_tx = {230, 400, 520}
+                                h_tx = {100} : v_tx = {20} : posx = {1, 1, 1} : posy = {230, 400, 520}
                                 Dim elenc(2) As Object, clrc As Color() = {Color.LightCyan}
                                 elenc(0) = "Data" : elenc(1) = "Operations" : elenc(2) = "Answer" : sc = 10
-                                p_l2_7(v_tx, h_tx, d_tx, x_tx, elenc, sc, clrc)
+                                p_l2_7(v_tx, h_tx, posx, posy, elenc, sc, clrc)
                                 att_niente()
                         End Select
                     Case Is > 1
