@@ -14,9 +14,9 @@ Module Lesson23
                             ' 4. The next call adds the row values 0 to 4 down the left side. The
                             ' 5x5 answer grid starts at x 109 and y 184, one cell to the right of
                             ' the header corner and one cell below it.
-                            p_tab_l2(30, 150, 6, 1, 80, 35, Color.Cyan, {"+", "0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", CSng(20 * FontScale), FontStyle.Bold)})
-                            p_tab_l2(30, 184, 1, 5, 80, 35, Color.Cyan, {"0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", CSng(20 * FontScale), FontStyle.Bold)})
-                            p_tab_t4(109, 184, 5, 5, 80, 35, Color.Yellow, {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}, Color.Red, {New Font("arial", CSng(18 * FontScale), FontStyle.Bold)})
+                            p_tab_l2(30, 150, 6, 1, 80, 35, Color.Cyan, {"+", "0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", 20 * FontScale, FontStyle.Bold)})
+                            p_tab_l2(30, 184, 1, 5, 80, 35, Color.Cyan, {"0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", 20 * FontScale, FontStyle.Bold)})
+                            p_tab_t4(109, 184, 5, 5, 80, 35, Color.Yellow, {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}, Color.Red, {New Font("arial", 18 * FontScale, FontStyle.Bold)})
 
                             For LoopIndex = 1 To 25
                                 t4_t(LoopIndex).textalign = 2
@@ -57,7 +57,7 @@ Module Lesson23
                             p_cons8("How many boxes are colored green, that is, where the result is zero? (Write the number in the yellow card.)", 110, 16, 12, 1, True, spieg_scrivi_tab_t_3, 3)
 
                             '     y    x    eti   dimens  colore      col fondo col carat
-                            p_t8({40}, {200}, {""}, {200}, {500}, {Color.Yellow}, {Color.Black}, {New Font("arial", CSng(18 * FontScale), FontStyle.Bold)})
+                            p_t8({40}, {200}, {""}, {200}, {500}, {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * FontScale, FontStyle.Bold)})
 
                             ' Bringing the card to the front keeps it above the table controls
                             ' built in step 1.
@@ -163,9 +163,9 @@ Module Lesson23
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             p_cons8("Complete this subtraction table by placing a dash '-' where the subtraction cannot be performed.", 110, 16, 12, 1, True, spieg_scrivi_tab_t_3, 3)
 
-                            p_tab_l2(30, 150, 6, 1, 80, 35, Color.Cyan, {"-", "0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", CSng(20 * FontScale), FontStyle.Bold)})
-                            p_tab_l2(30, 184, 1, 5, 80, 35, Color.Cyan, {"0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", CSng(20 * FontScale), FontStyle.Bold)})
-                            p_tab_t4(109, 184, 5, 5, 80, 35, Color.Yellow, {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}, Color.Red, {New Font("arial", CSng(18 * FontScale), FontStyle.Bold)})
+                            p_tab_l2(30, 150, 6, 1, 80, 35, Color.Cyan, {"-", "0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", 20 * FontScale, FontStyle.Bold)})
+                            p_tab_l2(30, 184, 1, 5, 80, 35, Color.Cyan, {"0", "1", "2", "3", "4"}, Color.Red, {New Font("arial", 20 * FontScale, FontStyle.Bold)})
+                            p_tab_t4(109, 184, 5, 5, 80, 35, Color.Yellow, {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}, Color.Red, {New Font("arial", 18 * FontScale, FontStyle.Bold)})
 
                             For LoopIndex = 1 To 25
                                 t4_t(LoopIndex).textalign = 2
@@ -203,7 +203,7 @@ Module Lesson23
                             p_cons8("How many boxes are colored green, that is, where the result is zero? (Write the number in the yellow card.)", 110, 16, 12, 1, True, spieg_scrivi_tab_t_3, 3)
 
                             '     y    x    eti   dimens  colore      col fondo col carat
-                            p_t8({40}, {200}, {""}, {200}, {500}, {Color.Yellow}, {Color.Black}, {New Font("arial", CSng(18 * FontScale), FontStyle.Bold)})
+                            p_t8({40}, {200}, {""}, {200}, {500}, {Color.Yellow}, {Color.Black}, {New Font("arial", 18 * FontScale, FontStyle.Bold)})
 
                             For LoopIndex = 1 To 1
                                 t8_t(LoopIndex).bringtofront()
