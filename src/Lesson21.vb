@@ -4,11 +4,11 @@ Module Lesson21
         If ActiveStep = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
-                    Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
+                    Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                    Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
                     ' The screen is built only when memorizza returns "inizio". Any other value
                     ' leaves this sub-step with nothing drawn.
-                    If Ultimae = "inizio" Then
+                    If tag = "inizio" Then
                         ' Scrivi e disegna gli assi
                         p_cons8("Match each numerical quantity with its corresponding mathematical symbol.", 90, 18, 12, 1, True,
                         spieg_ass, 2)
@@ -36,9 +36,9 @@ Module Lesson21
         If ActiveStep = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
-                    Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
-                    If Ultimae = "inizio" Then
+                    Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                    Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                    If tag = "inizio" Then
                         ' Scrivi e disegna gli assi
                         p_cons8("Indicate how many units these symbols correspond to.", 90, 18, 12, 1, True,
                         spieg_ass, 2)
@@ -64,9 +64,9 @@ Module Lesson21
         If ActiveStep = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
-                    Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
-                    If Ultimae = "inizio" Then
+                    Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                    Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                    If tag = "inizio" Then
                         ' Scrivi e disegna gli assi
                         p_cons8("Put these symbols in order of magnitude, starting from the smallest.", 90, 18, 12, 1, True,
                         spieg_ass, 2)
@@ -89,9 +89,9 @@ Module Lesson21
         If ActiveStep = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
-                    Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
-                    If Ultimae = "inizio" Then
+                    Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                    Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                    If tag = "inizio" Then
                         ' Scrivi e disegna gli assi
                         p_cons8("Match each number with its corresponding decomposition.", 90, 18, 12, 1, True,
                         spieg_ass, 2)
@@ -115,9 +115,9 @@ Module Lesson21
         If ActiveStep = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
-                    Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
-                    If Ultimae = "inizio" Then
+                    Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                    Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                    If tag = "inizio" Then
                         ' Scrivi e disegna gli assi
                         p_cons8("Match each decomposition with its corresponding number.", 90, 18, 12, 1, True,
                         spieg_ass, 2)
@@ -140,9 +140,9 @@ Module Lesson21
         If ActiveStep = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
-                    Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
-                    If Ultimae = "inizio" Then
+                    Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                    Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                    If tag = "inizio" Then
                         p_cons8("Write the number in digits, separating the thousands with a comma as in the example.", 90, 18, 12, 6, True,
                         spieg_scrivi, 1)
                         ' This list has eight lines, which matches the count of 8 passed to
@@ -167,9 +167,9 @@ Module Lesson21
         If ActiveStep = 1 Then
             Select Case sotto_es
                 Case 1
-                    Dim Ultimae As Object = memorizza(, , , , , , , , , , , True)
-                    Dim Penultimae As Object = memorizza(, , , , , , , , , , , , , True)
-                    If Ultimae = "inizio" Then
+                    Dim tag As Object = memorizza(, , , , , , , , , , , True)
+                    Dim tipo As Object = memorizza(, , , , , , , , , , , , , True)
+                    If tag = "inizio" Then
                         p_cons8("Write the number in words as in the example.", 90, 18, 12, 6, True,
                         spieg_scrivi, 1)
                         p_t(New Integer() {34},
