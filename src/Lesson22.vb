@@ -112,11 +112,11 @@ Module Lesson22
                                                     }
                             p_im3_6(r_col, posy, freccia, scale, col, {True})
                             Dim r() As Integer = {50}
-                            Dim textalign() As Integer = {34}
+                            Dim altez() As Integer = {34}
                             ' Cards 1 and 2 show the start and the added number; cards 3 and 4
                             ' start empty. Step 1 shows 5 and 4, so the pupil goes 5+4=9 on the
                             ' right card and back through 9-4=5.
-                            p_t8(textalign, r, {Choose(ActiveStep, "5", "24", "15"), Choose(ActiveStep, "4", "8", "14"), "", ""}, {80, 242, 400, 242}, {280, 195, 280, 375},
+                            p_t8(altez, r, {Choose(ActiveStep, "5", "24", "15"), Choose(ActiveStep, "4", "8", "14"), "", ""}, {80, 242, 400, 242}, {280, 195, 280, 375},
                            {color.cyan, color.yellow, color.yellow, color.yellow}, {color.black},
                            {New Font("arial", 14 * FontScale, FontStyle.Bold)})
                             For LoopIndex = 1 To 6
@@ -164,8 +164,8 @@ Module Lesson22
                                                     }
                             p_im3_6(r_col, posy, freccia, scale, col, {True})
                             Dim r() As Integer = {50}
-                            Dim textalign() As Integer = {34}
-                            p_t8(textalign, r, {"238", "125", "", ""}, {80, 242, 400, 242}, {280, 195, 280, 375},
+                            Dim altez() As Integer = {34}
+                            p_t8(altez, r, {"238", "125", "", ""}, {80, 242, 400, 242}, {280, 195, 280, 375},
                            {color.cyan, color.yellow, color.yellow, color.yellow}, {color.black},
                            {New Font("arial", 14 * FontScale, FontStyle.Bold)})
                             For LoopIndex = 1 To 6
@@ -183,10 +183,10 @@ Module Lesson22
                             Dim t3() As Integer = {2}
                             Dim t4() As Integer = {4}
                             Dim t5() As Integer = {5}
-                            Dim foc As Integer = 1
-                            Dim raggio As Integer = 18
+                            Dim tipo As Integer = 1
+                            Dim dim_font As Integer = 18
                             Dim lato1 As Integer = 6 : Dim lato2 As Integer = 5
-                            p_operaz(300, 410, 30, 30, lato1, lato2, t, t1, t2, t3, t4, t5, raggio, foc)
+                            p_operaz(300, 410, 30, 30, lato1, lato2, t, t1, t2, t3, t4, t5, dim_font, tipo)
                             Dim act As String = "Write the result"
                             ' The result digits are listed in the order a column addition is done,
                             ' units first, all in row 4. 8+5=13 writes 3 in column 4 and carries
@@ -195,7 +195,7 @@ Module Lesson22
                             t1 = {4, 3, 2}
                             t2 = {4, 4, 4}
                             Dim t9(0) As Integer : Dim t10() As Object = {act} : Dim t11(0) As Integer
-                            att_operaz_2(t, t1, t2, t9, t10, t11, lato1, lato2, foc)
+                            att_operaz_2(t, t1, t2, t9, t10, t11, lato1, lato2, tipo)
                         End If
                     Case Is > 1
                         att_operaz_2(0, 0, 0, 0, 0, 0, 0, 0, 0)
@@ -251,10 +251,10 @@ Module Lesson22
                                                     }
                             p_im3_6(r_col, posy, freccia, scale, col, {True})
                             Dim r() As Integer = {50}
-                            Dim textalign() As Integer = {34}
+                            Dim altez() As Integer = {34}
                             ' Only the start card is filled here. The pupil rebuilds the rest of
                             ' the graph from the green operations.
-                            p_t8(textalign, r, {Choose(ActiveStep, "6", "45", "235"), "", "", ""}, {80, 242, 400, 242}, {280, 195, 280, 375},
+                            p_t8(altez, r, {Choose(ActiveStep, "6", "45", "235"), "", "", ""}, {80, 242, 400, 242}, {280, 195, 280, 375},
                          {color.cyan, color.yellow, color.yellow, color.yellow}, {color.black},
                          {New Font("arial", 14 * FontScale, FontStyle.Bold)})
                             For LoopIndex = 1 To 4
@@ -321,10 +321,10 @@ Module Lesson22
                                                     }
                             p_im3_6(r_col, posy, freccia, scale, col, {True})
                             Dim r() As Integer = {50}
-                            Dim textalign() As Integer = {34}
+                            Dim altez() As Integer = {34}
                             ' Here the graph is already complete and the pupil only writes the
                             ' operations. Step 1 shows 24, 145, 169 and 145.
-                            p_t8(textalign, r, {Choose(ActiveStep, "24", "135", "108"), Choose(ActiveStep, "145", "123", "100"), Choose(ActiveStep, "169", "258", "208"), Choose(ActiveStep, "145", "123", "100")}, {80, 242, 400, 242}, {280, 195, 280, 375},
+                            p_t8(altez, r, {Choose(ActiveStep, "24", "135", "108"), Choose(ActiveStep, "145", "123", "100"), Choose(ActiveStep, "169", "258", "208"), Choose(ActiveStep, "145", "123", "100")}, {80, 242, 400, 242}, {280, 195, 280, 375},
                          {color.cyan, color.yellow, color.yellow, color.yellow}, {color.black},
                          {New Font("arial", 14 * FontScale, FontStyle.Bold)})
                             For LoopIndex = 1 To 6
@@ -375,11 +375,11 @@ Module Lesson22
                             ' Each odd-numbered string is an addition and the next one is its
                             ' inverse. Every pair returns to the first addend, as in 369+258=627
                             ' and 627-258=369. Decimals are included: 3.2+4.3=7.5 and 7.5-4.3=3.2.
-                            Dim t19 As String = "" : Dim t1 As String = "8+4=12" : Dim t2 As String = "12-4=8" : Dim t3 As String = "24+12=36" : Dim t4 As String = "36-12=24" : Dim t5 As String = "123+105=228" : Dim t6 As String = "228-105=123" : Dim t7 As String = "369+258=627" : Dim t8 As String = "627-258=369" : Dim t9 As String = "456+345=801" : Dim t10 As String = "801-345=456" : Dim t11 As String = "1200+1400=2600" : Dim t12 As String = "2600-1400=1200" : Dim t13 As String = "34.2+21.2=55.4" : Dim t14 As String = "55.4-21.2=34.2" : Dim t15 As String = "3.2+4.3=7.5" : Dim t16 As String = "7.5-4.3=3.2"
+                            Dim vuota As String = "" : Dim t1 As String = "8+4=12" : Dim t2 As String = "12-4=8" : Dim t3 As String = "24+12=36" : Dim t4 As String = "36-12=24" : Dim t5 As String = "123+105=228" : Dim t6 As String = "228-105=123" : Dim t7 As String = "369+258=627" : Dim t8 As String = "627-258=369" : Dim t9 As String = "456+345=801" : Dim t10 As String = "801-345=456" : Dim t11 As String = "1200+1400=2600" : Dim t12 As String = "2600-1400=1200" : Dim t13 As String = "34.2+21.2=55.4" : Dim t14 As String = "55.4-21.2=34.2" : Dim t15 As String = "3.2+4.3=7.5" : Dim t16 As String = "7.5-4.3=3.2"
                             ' The additions sit at odd positions and the pupil's answers at even
                             ' positions. Position 2 is filled with t2 as the worked example. The
-                            ' other even positions hold the empty t19 and are the ones to fill.
-                            Dim t() As String = {t1, t2, t3, t19, t5, t19, t7, t19, t9, t19, t11, t19, t13, t19, t15, t19}
+                            ' other even positions hold the empty vuota and are the ones to fill.
+                            Dim t() As String = {t1, t2, t3, vuota, t5, vuota, t7, vuota, t9, vuota, t11, vuota, t13, vuota, t15, vuota}
                             p_t(altez, larg, t, px, py, col, col1, fonts)
                             Dim t17 As String = Choose(ActiveStep, "24+145=169", "135+123=258", "108+100=208")
                             Dim t18 As String = Choose(ActiveStep, "169-145=24", "258-123=135", "208-100=108")
