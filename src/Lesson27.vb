@@ -13,9 +13,7 @@ Module Lesson27
                     Case 1
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
-                                Dim testo As String
-                                testo = "Solve this three‑step problem. Press 'Continue' to begin."
-                                p_cons8(testo, 90, 14, 12, 9, True, "", 3)
+                                p_cons8("Solve this three‑step problem. Press 'Continue' to begin.", 90, 14, 12, 9, True, "", 3)
                                 p_rtb(120, 560, 0, 90, Color.Yellow, "probl_24", "f.i.n.e.24")
                                 ' There are five labels: three data rows at y = 250, 280 and 310,
                                 ' then two answer sentences at y = 540 and 570. The answer steps
@@ -259,9 +257,7 @@ Module Lesson27
                     Case 1
                         Select Case memorizza(, , , , , , , , , , , True)
                             Case "inizio"
-                                Dim testo As String
-                                testo = "Solve this three‑step problem. Press 'Continue' to begin."
-                                p_cons8(testo, 90, 14, 12, 9, True, "", 3)
+                                p_cons8("Solve this three‑step problem. Press 'Continue' to begin.", 90, 14, 12, 9, True, "", 3)
                                 p_rtb(120, 560, 0, 90, Color.Yellow, "probl_25", "f.i.n.e.25")
                                 ' There are four labels: three data rows and a single answer
                                 ' sentence. Only Cards(4) is filled at the end.
