@@ -1,15 +1,16 @@
 Module Lesson35
     ''' <summary>
-    ''' vz, wa and wb hold the state of exercise 1 between events. vz is the first card turned over
-    ''' in the current trial (0 means none), wa counts card clicks since the last shuffle, and wb
-    ''' counts recorded trials. wc, wd and we play the same roles for exercise 2.
+    ''' carta_girata1, clic_carte1 and prove1 hold the state of exercise 1 between events.
+    ''' carta_girata1 is the first card turned over in the current trial (0 means none), clic_carte1
+    ''' counts card clicks since the last shuffle, and prove1 counts recorded trials.
+    ''' carta_girata2, clic_carte2 and prove2 play the same roles for exercise 2.
     ''' </summary>
-    Private vz As Integer
-    Private wa As Integer
-    Private wb As Integer
-    Private wc As Integer
-    Private wd As Integer
-    Private we As Integer
+    Private carta_girata1 As Integer
+    Private clic_carte1 As Integer
+    Private prove1 As Integer
+    Private carta_girata2 As Integer
+    Private clic_carte2 As Integer
+    Private prove2 As Integer
 
     Private Sub esercizio01()
         Select Case ActiveStep
@@ -44,9 +45,9 @@ Module Lesson35
                             For LoopIndex = 31 To 40
                                 l1_t(LoopIndex).Visible = False
                             Next
-                            vz = 0
-                            wa = 0
-                            wb = 0
+                            carta_girata1 = 0
+                            clic_carte1 = 0
+                            prove1 = 0
                             ct(2).Enabled = False
                             MainForm.inizio.Text = ""
                             MainForm.inizio.Enabled = False
@@ -93,8 +94,8 @@ Module Lesson35
                                     Next
                                     mescola_carte(arr)
                                     ' A card turned over before the shuffle is not the one drawn.
-                                    vz = 0
-                                    wa = 0
+                                    carta_girata1 = 0
+                                    clic_carte1 = 0
                                     ' Shuffle stays disabled until Record is pressed, and the
                                     ' card-click handler uses this to decide when to enable
                                     ' Record.
@@ -111,17 +112,17 @@ Module Lesson35
                                         d = "Now record the card you turned over by clicking the 'Record' button. If you found the king, the box corresponding to the king will be colored; if you found the queen, the box corresponding to the queen will be colored."
                                         ' The instruction appears only on the first card click of
                                         ' the first trial.
-                                        If l1_t(44).text = 0 And wa = 0 Then
+                                        If l1_t(44).text = 0 And clic_carte1 = 0 Then
                                             p_cons1(d)
                                         End If
 
                                         pt(a3).bringtofront()
-                                        wa = wa + 1
+                                        clic_carte1 = clic_carte1 + 1
                                         ' Only the first card clicked since the last shuffle is
-                                        ' kept in vz. Later clicks in the same trial turn cards
-                                        ' over but do not change what is recorded.
-                                        If wa = 1 Then
-                                            vz = a3
+                                        ' kept in carta_girata1. Later clicks in the same trial
+                                        ' turn cards over but do not change what is recorded.
+                                        If clic_carte1 = 1 Then
+                                            carta_girata1 = a3
                                         End If
 
                                         ' Record is enabled only while Shuffle is disabled, which
@@ -149,14 +150,14 @@ Module Lesson35
                                     ' row. 1 to 8 is the king row (boxes 1 to 10, red) and 9 to 10
                                     ' is the queen row (boxes 21 to 30, magenta). These ranges
                                     ' must follow the order of the list given to p_carte.
-                                    If vz >= 1 And vz <= 8 Then
+                                    If carta_girata1 >= 1 And carta_girata1 <= 8 Then
                                         sta_dr_re = 1
                                         re_re = 10
                                         tt = Color.Red
 
                                     End If
 
-                                    If vz >= 9 And vz <= 10 Then
+                                    If carta_girata1 >= 9 And carta_girata1 <= 10 Then
                                         sta_dr_re = 21
                                         re_re = 30
                                         tt = Color.Magenta
@@ -179,24 +180,24 @@ Module Lesson35
 
                                     ' The box to colour is at the row start plus the boxes already
                                     ' coloured.
-                                    If vz >= 1 Or vz <= 8 Or vz >= 9 Or vz <= 10 Then
+                                    If carta_girata1 >= 1 Or carta_girata1 <= 8 Or carta_girata1 >= 9 Or carta_girata1 <= 10 Then
                                         l1_t(sta_dr_re + tota).BackColor = tt
                                     End If
 
 
                                     ' This resets for the next trial. Record turns off and Shuffle
-                                    ' turns on, and vz and wa are cleared so the next trial's
-                                    ' first click sets the card.
+                                    ' turns on, and carta_girata1 and clic_carte1 are cleared so
+                                    ' the next trial's first click sets the card.
                                     ct(2).Enabled = False
                                     ct(1).Enabled = True
-                                    wb = wb + 1
-                                    l1_t(44).text = wb
-                                    vz = 0
-                                    wa = 0
+                                    prove1 = prove1 + 1
+                                    l1_t(44).text = prove1
+                                    carta_girata1 = 0
+                                    clic_carte1 = 0
                                     ' After the tenth trial the step can be completed. The counter
                                     ' is not checked past 10, because Record stays disabled until
                                     ' another shuffle.
-                                    If wb = 10 Then
+                                    If prove1 = 10 Then
                                         p_inizio(3, True)
                                     End If
                                 End If
@@ -300,9 +301,9 @@ Module Lesson35
                             For LoopIndex = 31 To 40
                                 l1_t(LoopIndex).Visible = False
                             Next
-                            wc = 0
-                            wd = 0
-                            we = 0
+                            carta_girata2 = 0
+                            clic_carte2 = 0
+                            prove2 = 0
                             ct(2).Enabled = False
                             MainForm.inizio.Text = ""
                             MainForm.inizio.Enabled = False
@@ -338,8 +339,8 @@ Module Lesson35
                                         pt(UBound(arr) + 1 + LoopIndex + 1).bringtofront()
                                     Next
                                     mescola_carte(arr)
-                                    wc = 0
-                                    wd = 0
+                                    carta_girata2 = 0
+                                    clic_carte2 = 0
                                     ct(1).Enabled = False
                                 End If
                             End If
@@ -352,14 +353,14 @@ Module Lesson35
                                         Dim d As Object
                                         d = "Now record the card you turned over by clicking the 'Record' button. If you found the king, the box corresponding to the king will be colored; if you found the jester, the box corresponding to the jester will be colored."
 
-                                        If l1_t(44).text = 0 And wd = 0 Then
+                                        If l1_t(44).text = 0 And clic_carte2 = 0 Then
                                             p_cons1(d)
                                         End If
 
                                         pt(a3).bringtofront()
-                                        wd = wd + 1
-                                        If wd = 1 Then
-                                            wc = a3
+                                        clic_carte2 = clic_carte2 + 1
+                                        If clic_carte2 = 1 Then
+                                            carta_girata2 = a3
                                         End If
 
                                         If ct(1).Enabled = False Then
@@ -383,13 +384,13 @@ Module Lesson35
                                     ' The same rule as exercise 1 with a 6 to 4 split: cards 1 to
                                     ' 6 go to the king row and 7 to 10 to the jester row. This
                                     ' must follow the order of the list given to p_carte.
-                                    If wc >= 1 And wc <= 6 Then
+                                    If carta_girata2 >= 1 And carta_girata2 <= 6 Then
                                         sta_dr_re = 1
                                         re_re = 10
                                         tt = Color.Red
                                     End If
 
-                                    If wc >= 7 And wc <= 10 Then
+                                    If carta_girata2 >= 7 And carta_girata2 <= 10 Then
                                         sta_dr_re = 21
                                         re_re = 30
                                         tt = Color.Magenta
@@ -404,18 +405,18 @@ Module Lesson35
                                         Next
                                     End If
 
-                                    If wc >= 1 Or wc <= 8 Or wc >= 9 Or wc <= 10 Then
+                                    If carta_girata2 >= 1 Or carta_girata2 <= 8 Or carta_girata2 >= 9 Or carta_girata2 <= 10 Then
                                         l1_t(sta_dr_re + tota).BackColor = tt
                                     End If
 
 
                                     ct(2).Enabled = False
                                     ct(1).Enabled = True
-                                    we = we + 1
-                                    l1_t(44).text = we
-                                    wc = 0
-                                    wd = 0
-                                    If we = 10 Then
+                                    prove2 = prove2 + 1
+                                    l1_t(44).text = prove2
+                                    carta_girata2 = 0
+                                    clic_carte2 = 0
+                                    If prove2 = 10 Then
                                         p_inizio(3, True)
                                     End If
                                 End If
