@@ -75,7 +75,7 @@ Module Lesson35
 
                                     ' The instruction appears only during the first trial, while
                                     ' the trial label still reads 0.
-                                    If l1_t(44).text = CStr(0) Then
+                                    If l1_t(44).text = "0" Then
                                         p_cons1(d)
                                     End If
                                     Dim arr
@@ -172,7 +172,7 @@ Module Lesson35
                                     Dim tota
                                     If sta_dr_re > 0 Then
                                         For LoopIndex = sta_dr_re To re_re
-                                            If CType(l1_t(LoopIndex).BackColor, Color) = tt Then
+                                            If l1_t(LoopIndex).BackColor = tt Then
                                                 tota += 1
                                             End If
                                         Next
@@ -233,12 +233,12 @@ Module Lesson35
                             ' 40 are hidden and the record step never colours them, so the counts
                             ' equal the red and magenta boxes seen by the pupil.
                             For LoopIndex = 1 To 20
-                                If CType(l1_t(LoopIndex).BackColor, Color) = Color.Red Then
+                                If l1_t(LoopIndex).BackColor = Color.Red Then
                                     conr_rosso += 1
                                 End If
                             Next
                             For LoopIndex = 21 To 40
-                                If CType(l1_t(LoopIndex).BackColor, Color) = Color.Magenta Then
+                                If l1_t(LoopIndex).BackColor = Color.Magenta Then
                                     conr_malva += 1
                                 End If
                             Next
@@ -324,7 +324,7 @@ Module Lesson35
                                     Dim d As Object
 
                                     d = "These are the same cards as before, shuffled and dealt face down. Turn over any card you choose by clicking on it."
-                                    If l1_t(44).text = CStr(0) Then
+                                    If l1_t(44).text = "0" Then
                                         p_cons1(d)
                                     End If
                                     Dim arr
@@ -399,7 +399,7 @@ Module Lesson35
                                     Dim tota
                                     If sta_dr_re > 0 Then
                                         For LoopIndex = sta_dr_re To re_re
-                                            If CType(l1_t(LoopIndex).BackColor, Color) = tt Then
+                                            If l1_t(LoopIndex).BackColor = tt Then
                                                 tota += 1
                                             End If
                                         Next
@@ -443,12 +443,12 @@ Module Lesson35
                             conr_rosso = 0
                             conr_malva = 0
                             For LoopIndex = 1 To 20
-                                If CType(l1_t(LoopIndex).BackColor, Color) = Color.Red Then
+                                If l1_t(LoopIndex).BackColor = Color.Red Then
                                     conr_rosso += 1
                                 End If
                             Next
                             For LoopIndex = 21 To 40
-                                If CType(l1_t(LoopIndex).BackColor, Color) = Color.Magenta Then
+                                If l1_t(LoopIndex).BackColor = Color.Magenta Then
                                     conr_malva += 1
                                 End If
                             Next
