@@ -407,29 +407,29 @@ Module Lesson29
 
                     ' Paired by index: entry 0 is a 12-point "2" and entry 1 a 24-point "dm",
                     ' set side by side to form the unit label.
-                    Dim Pos0 As Object = {15, 60}
-                    Dim posx As Object = {20, 45}
-                    Dim posy As Object = {295, 250}
-                    Dim size_p As Object = {500}
+                    Dim largh_t As Object = {15, 60}
+                    Dim alt_t As Object = {20, 45}
+                    Dim posx_t As Object = {295, 250}
+                    Dim posy_t As Object = {500}
 
                     'preparazione delle due label
                     txt_t = {"2", "dm"}
                     Dim font1 As Object = {New Font("arial", 12 * FontScale, FontStyle.Bold), New Font("arial", 24 * FontScale, FontStyle.Bold)}
                     Dim colore1 As Object = {Color.Yellow}
                     Dim colore_ss1 As Object = {Color.Black}
-                    prep_tx.p_t6(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t6(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     ' Reassigned with single entries for the answer label. p_t6 has already
                     ' used the two-entry values, so they are no longer needed.
                     colore_ss1 = {Color.Black}
                     font1 = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
-                    Pos0 = {50}
-                    posx = {45}
-                    posy = {200}
-                    size_p = {500}
+                    largh_t = {50}
+                    alt_t = {45}
+                    posx_t = {200}
+                    posy_t = {500}
                     colore1 = {Color.Yellow}
                     txt_t = {""}
-                    prep_tx.p_t7(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t7(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     Dim num_casella As Object
                     Dim y As Object = {1}
@@ -495,27 +495,27 @@ Module Lesson29
                     spieg = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(test_spieg_scrivi, 100, 12, 10, 9, True, spieg, 2)
 
-                    Dim Pos0 As Object = {15, 60}
-                    Dim posx As Object = {20, 45}
-                    Dim posy As Object = {295, 250}
-                    Dim size_p As Object = {500}
+                    Dim largh_t As Object = {15, 60}
+                    Dim alt_t As Object = {20, 45}
+                    Dim posx_t As Object = {295, 250}
+                    Dim posy_t As Object = {500}
 
                     'preparazione delle due label
                     txt_t = {"2", "dm"}
                     Dim font1 As Object = {New Font("arial", 12 * FontScale, FontStyle.Bold), New Font("arial", 24 * FontScale, FontStyle.Bold)}
                     Dim colore1 As Object = {Color.Yellow}
                     Dim colore_ss1 As Object = {Color.Black}
-                    prep_tx.p_t6(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t6(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     colore_ss1 = {Color.Black}
                     font1 = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
-                    Pos0 = {50}
-                    posx = {45}
-                    posy = {200}
-                    size_p = {500}
+                    largh_t = {50}
+                    alt_t = {45}
+                    posx_t = {200}
+                    posy_t = {500}
                     colore1 = {Color.Yellow}
                     txt_t = {""}
-                    prep_tx.p_t7(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t7(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     Dim num_casella As Object
                     Dim y As Object = {1}
@@ -581,27 +581,27 @@ Module Lesson29
                     spieg = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(testo, 100, 12, 10, 9, True, spieg, 2)
 
-                    Dim Pos0 As Object = {15, 60}
-                    Dim posx As Object = {20, 45}
-                    Dim posy As Object = {295, 250}
-                    Dim size_p As Object = {500}
+                    Dim largh_t As Object = {15, 60}
+                    Dim alt_t As Object = {20, 45}
+                    Dim posx_t As Object = {295, 250}
+                    Dim posy_t As Object = {500}
 
                     'preparazione delle due label
                     txt_t = {"2", "dm"}
                     Dim font1 As Object = {New Font("arial", 12 * FontScale, FontStyle.Bold), New Font("arial", 24 * FontScale, FontStyle.Bold)}
                     Dim colore1 As Object = {Color.Yellow}
                     Dim colore_ss1 As Object = {Color.Black}
-                    prep_tx.p_t6(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t6(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     colore_ss1 = {Color.Black}
                     font1 = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
-                    Pos0 = {50}
-                    posx = {45}
-                    posy = {200}
-                    size_p = {500}
+                    largh_t = {50}
+                    alt_t = {45}
+                    posx_t = {200}
+                    posy_t = {500}
                     colore1 = {Color.Yellow}
                     txt_t = {""}
-                    prep_tx.p_t7(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t7(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     Dim num_casella As Object
                     Dim y As Object = {1}
@@ -669,27 +669,27 @@ Module Lesson29
                     spieg = prep_testo.spieg_scrivi_tab_t_3
                     prep_cons.p_cons8(testo, 100, 12, 10, 9, True, spieg, 2)
 
-                    Dim Pos0 As Object = {15, 60}
-                    Dim posx As Object = {20, 45}
-                    Dim posy As Object = {295, 250}
-                    Dim size_p As Object = {500}
+                    Dim largh_t As Object = {15, 60}
+                    Dim alt_t As Object = {20, 45}
+                    Dim posx_t As Object = {295, 250}
+                    Dim posy_t As Object = {500}
 
                     'preparazione delle due label
                     txt_t = {"2", "dm"}
                     Dim font1 As Object = {New Font("arial", 12 * FontScale, FontStyle.Bold), New Font("arial", 24 * FontScale, FontStyle.Bold)}
                     Dim colore1 As Object = {Color.Yellow}
                     Dim colore_ss1 As Object = {Color.Black}
-                    prep_tx.p_t6(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t6(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     colore_ss1 = {Color.Black}
                     font1 = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
-                    Pos0 = {50}
-                    posx = {45}
-                    posy = {200}
-                    size_p = {500}
+                    largh_t = {50}
+                    alt_t = {45}
+                    posx_t = {200}
+                    posy_t = {500}
                     colore1 = {Color.Yellow}
                     txt_t = {""}
-                    prep_tx.p_t7(posx, Pos0, txt_t, posy, size_p, colore1, colore_ss1, font1)
+                    prep_tx.p_t7(alt_t, largh_t, txt_t, posx_t, posy_t, colore1, colore_ss1, font1)
 
                     Dim num_casella As Object
                     Dim y As Object = {1}
