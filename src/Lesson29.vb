@@ -742,12 +742,10 @@ Module Lesson29
                     s = 35
                     c = 3
                     a = 2
-                    Dim col
                     ' Choose is 1-based and returns Nothing outside 1..4. The guard at the top
                     ' of the method keeps ActiveStep in range.
-                    col = Choose(ActiveStep, Color.Yellow, Color.Magenta, Color.GreenYellow, Color.Red)
                     Dim col_r As Object
-                    col_r = col
+                    col_r = Choose(ActiveStep, Color.Yellow, Color.Magenta, Color.GreenYellow, Color.Red)
 
                     prep_disegno.prep_rettangolo_con_reticolo(x, y, s, c, a, col_r)
                     'portiamo il rettangolo dietro le caselle di testo e le caselle reticolo
