@@ -121,13 +121,12 @@ Module Lesson40
                             ' 130.
                             crea_poligono_pieno_bmp(500 * rs, 130 * FontScale, Color.Black, Color.Cyan, 2, 50 * FontScale, 5, 0)
 
-                            Dim x_doma As Object
-                            x_doma = New Integer() {550}
-                            Dim y_doma As Object
-                            y_doma = New Integer() {25}
+                            Dim larghezza As Object
+                            larghezza = New Integer() {550}
+                            Dim altezza As Object
+                            altezza = New Integer() {25}
                             Dim x_dato As Object = calc_posx(5, 550, 4, 1)
                             Dim y_dato As Object = calc_posy(470, 25, 4, 1)
-                            Dim colore_dato As Object
                             Dim txt As String() = {"The position of the figure on the plane has changed.", "The size of the figure has changed.", "The shape of the figure has changed.", "The orientation of the figure has changed (it has been rotated)."}
                             ' The answers are shown in this shuffled order, and att_risposte_c
                             ' below counts positions in it from 1, not indexes into txt. Position
@@ -135,7 +134,7 @@ Module Lesson40
                             ' choice. Reordering either array means renumbering the answer list.
                             Dim testo_dato As Object() = {txt(2), txt(1), txt(3), txt(0)}
                             Dim size_testo_dato = 12
-                            p_c_6(y_doma, x_doma, x_dato, y_dato, size_testo_dato, testo_dato)
+                            p_c_6(altezza, larghezza, x_dato, y_dato, size_testo_dato, testo_dato)
 
                             ' Later sub-steps pass this same answer list again instead of zeros,
                             ' so a change to the correct choices must be made in both calls.
@@ -254,13 +253,12 @@ Module Lesson40
 
                             crea_poligono_pieno_bmp(260 * rs, 346 * FontScale, Color.Black, Color.Magenta, 2, 52 * FontScale, 6, 90)
 
-                            Dim x_doma As Object
-                            x_doma = New Integer() {550}
-                            Dim y_doma As Object
-                            y_doma = New Integer() {25}
+                            Dim larghezza As Object
+                            larghezza = New Integer() {550}
+                            Dim altezza As Object
+                            altezza = New Integer() {25}
                             Dim x_dato As Object = calc_posx(5, 550, 4, 1)
                             Dim y_dato As Object = calc_posy(490, 25, 4, 1)
-                            Dim colore_dato As Object
                             Dim txt As String() = {"The shape of the figure.", "The size of the figure.", "The orientation of the figure.", "The position of the figure."}
                             ' This uses the same shuffle as esercizio01. Positions 1, 2 and 4 hold
                             ' txt(2), txt(1) and txt(0), which are orientation, size and shape,
@@ -268,7 +266,7 @@ Module Lesson40
                             ' position, and is wrong.
                             Dim testo_dato As Object() = {txt(2), txt(1), txt(3), txt(0)}
                             Dim size_testo_dato = 12
-                            p_c_6(y_doma, x_doma, x_dato, y_dato, size_testo_dato, testo_dato)
+                            p_c_6(altezza, larghezza, x_dato, y_dato, size_testo_dato, testo_dato)
 
                             ' The same list is repeated for the later sub-steps below, so both
                             ' calls must change together.
