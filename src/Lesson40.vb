@@ -15,9 +15,9 @@ Module Lesson40
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
-                            Dim y_testo As Object = "Move the figure 5 squares upwards and then press 'Enter'. To move the figure, read the explanations on the side."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 70, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 5 squares upwards and then press 'Enter'. To move the figure, read the explanations on the side."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 70, 14, 10, 1, True, spieg, 1)
 
                             ' The sheet and the grid are drawn only in step 1; later steps only
                             ' redraw the figure, so they rely on step 1 having run first.
@@ -45,9 +45,9 @@ Module Lesson40
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
-                            Dim y_testo As Object = "Move the figure 7 squares to the right and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 70, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 7 squares to the right and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 70, 14, 10, 1, True, spieg, 1)
 
                             ' The figure is redrawn where the previous step should have left it: 5
                             ' squares up from y 280 is 280 - 5 × 30 = 130.
@@ -64,9 +64,9 @@ Module Lesson40
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
-                            Dim y_testo As Object = "Move the figure 5 squares down and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 5 squares down and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
 
                             ' 7 squares right from x 80 is 80 + 7 × 30 = 290.
                             crea_poligono_pieno_bmp(290 * rs, 130 * FontScale, Color.Black, Color.Cyan, 2, 50 * FontScale, 5, 0)
@@ -82,9 +82,9 @@ Module Lesson40
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
-                            Dim y_testo As Object = "Move the figure 7 squares to the right and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 7 squares to the right and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
 
                             crea_poligono_pieno_bmp(290 * rs, 280 * FontScale, Color.Black, Color.Cyan, 2, 50 * FontScale, 5, 0)
 
@@ -99,9 +99,9 @@ Module Lesson40
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
-                            Dim y_testo As Object = "Move the figure 5 squares up and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 5 squares up and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
 
                             crea_poligono_pieno_bmp(500 * rs, 280 * FontScale, Color.Black, Color.Cyan, 2, 50 * FontScale, 5, 0)
 
@@ -114,9 +114,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "What changes occurred when this geometric figure was moved? Choose the correct answer."
-                            Dim y_istr As Object = ""
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "What changes occurred when this geometric figure was moved? Choose the correct answer."
+                            Dim spieg As Object = ""
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
                             ' The figure is drawn at (500, 130), where step 5 ends: 280 - 5 × 30 =
                             ' 130.
                             crea_poligono_pieno_bmp(500 * rs, 130 * FontScale, Color.Black, Color.Cyan, 2, 50 * FontScale, 5, 0)
@@ -159,9 +159,9 @@ Module Lesson40
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
-                            Dim y_testo As Object = "When a figure is moved on a plane without changing its shape or size and without rotating it, the transformation is called a TRANSLATION. Translate the figure 12 squares to the right and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 80, 10, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "When a figure is moved on a plane without changing its shape or size and without rotating it, the transformation is called a TRANSLATION. Translate the figure 12 squares to the right and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 80, 10, 10, 1, True, spieg, 1)
 
                             p_foglio_dis_6(410, 560, 0, 80, Color.Orange, True)
                             MainForm.p.Refresh()
@@ -180,9 +180,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Move the figure 7 squares up and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 70, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 7 squares up and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 70, 14, 10, 1, True, spieg, 1)
 
                             ' 7 squares up from y 346 is 346 - 7 × 30 = 136, the y used in the
                             ' next step.
@@ -197,9 +197,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Move the figure 12 squares to the left and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 12 squares to the left and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
 
                             crea_poligono_pieno_bmp(440 * rs, 136 * FontScale, Color.Black, Color.Magenta, 2, 52 * FontScale, 6, 90)
 
@@ -214,9 +214,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Move the figure 6 squares to the right and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 6 squares to the right and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
 
                             ' 12 squares left from x 440 is 440 - 360 = 80.
                             crea_poligono_pieno_bmp(80 * rs, 136 * FontScale, Color.Black, Color.Magenta, 2, 52 * FontScale, 6, 90)
@@ -230,9 +230,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Move the figure 7 squares down and then press 'Enter'."
-                            Dim y_istr As Object = spieg_trasl_pol_reg_ret_ok
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Move the figure 7 squares down and then press 'Enter'."
+                            Dim spieg As Object = spieg_trasl_pol_reg_ret_ok
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
 
                             ' 6 squares right from x 80 is 80 + 6 × 30 = 260.
                             crea_poligono_pieno_bmp(260 * rs, 136 * FontScale, Color.Black, Color.Magenta, 2, 52 * FontScale, 6, 90)
@@ -247,9 +247,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "When a figure is translated on a plane, what stays the same? Choose the correct answers."
-                            Dim y_istr As Object = ""
-                            p_cons8(y_testo, 90, 14, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "When a figure is translated on a plane, what stays the same? Choose the correct answers."
+                            Dim spieg As Object = ""
+                            p_cons8(testo, 90, 14, 10, 1, True, spieg, 1)
 
                             crea_poligono_pieno_bmp(260 * rs, 346 * FontScale, Color.Black, Color.Magenta, 2, 52 * FontScale, 6, 90)
 
@@ -291,9 +291,9 @@ Module Lesson40
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
-                            Dim y_testo As Object = "Rotate the figure 180 degrees clockwise and then press the 'Enter' button. The top vertex of this figure marks 0 degrees on the protractor, so you must rotate the figure until the vertex reaches 180 degrees, which is a half turn. To rotate the figure, read the explanations on the side."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Rotate the figure 180 degrees clockwise and then press the 'Enter' button. The top vertex of this figure marks 0 degrees on the protractor, so you must rotate the figure until the vertex reaches 180 degrees, which is a half turn. To rotate the figure, read the explanations on the side."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             p_foglio_dis_6(480, 560, 0, 120, Color.Transparent, True)
                             MainForm.p.Refresh()
@@ -315,9 +315,9 @@ Module Lesson40
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
 
-                            Dim y_testo As Object = "Rotate the figure another 30 degrees clockwise."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Rotate the figure another 30 degrees clockwise."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.Magenta, Color.Magenta, 2, 180 * FontScale, 3, 180)
                             ' Turning another 30 clockwise from 180 gives 210.
@@ -330,9 +330,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Perform a 60-degree counterclockwise rotation."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Perform a 60-degree counterclockwise rotation."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.Magenta, Color.Magenta, 2, 180 * FontScale, 3, 210)
 
@@ -354,9 +354,9 @@ Module Lesson40
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
-                            Dim y_testo As Object = "Rotate the figure 36 degrees clockwise and then press the 'Enter' button. The top vertex of this figure marks 0 degrees on the protractor, so you must rotate the figure until the vertex reaches 36 degrees."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Rotate the figure 36 degrees clockwise and then press the 'Enter' button. The top vertex of this figure marks 0 degrees on the protractor, so you must rotate the figure until the vertex reaches 36 degrees."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             p_foglio_dis_6(480, 560, 0, 120, Color.Transparent, True)
                             MainForm.p.Refresh()
@@ -377,9 +377,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Rotate the figure another 18 degrees clockwise."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Rotate the figure another 18 degrees clockwise."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.Magenta, Color.Magenta, 2, 180 * FontScale, 5, 36)
                             ' 36 + 18 = 54.
@@ -392,9 +392,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Perform a 36-degree rotation (when the direction of rotation is not specified, a clockwise rotation is assumed)."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Perform a 36-degree rotation (when the direction of rotation is not specified, a clockwise rotation is assumed)."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.Magenta, Color.Magenta, 2, 180 * FontScale, 5, 54)
 
@@ -416,9 +416,9 @@ Module Lesson40
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
-                            Dim y_testo As Object = "Perform a counterclockwise rotation of a straight angle and then press the 'Enter' button. Remember that a straight angle is half a turn, which is 180 degrees, so you must rotate the figure backwards by 180 degrees."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Perform a counterclockwise rotation of a straight angle and then press the 'Enter' button. Remember that a straight angle is half a turn, which is 180 degrees, so you must rotate the figure backwards by 180 degrees."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             p_foglio_dis_6(480, 560, 0, 120, Color.Transparent, True)
                             MainForm.p.Refresh()
@@ -438,9 +438,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Rotate the figure clockwise by a right angle, that is, a quarter turn, or 90 degrees."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Rotate the figure clockwise by a right angle, that is, a quarter turn, or 90 degrees."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.Orange, Color.Orange, 2, 180 * FontScale, 3, -180)
                             ' A clockwise quarter turn from -180 gives -180 + 90 = -90. The figure
@@ -455,9 +455,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Perform a counterclockwise rotation of a straight angle, that is, a half turn (180 degrees)."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Perform a counterclockwise rotation of a straight angle, that is, a half turn (180 degrees)."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.Orange, Color.Orange, 2, 180 * FontScale, 3, -90)
 
@@ -481,9 +481,9 @@ Module Lesson40
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
                             scarica_es()
 
-                            Dim y_testo As Object = "Now try without the protractor. Perform a counterclockwise rotation of a straight angle and then press the 'Enter' button. Remember that a straight angle is a half turn, which is 180 degrees, so you must rotate the figure backwards by 180 degrees."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 1, True, y_istr, 1)
+                            Dim testo As Object = "Now try without the protractor. Perform a counterclockwise rotation of a straight angle and then press the 'Enter' button. Remember that a straight angle is a half turn, which is 180 degrees, so you must rotate the figure backwards by 180 degrees."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 1, True, spieg, 1)
 
                             p_foglio_dis_6(480, 560, 0, 120, Color.Transparent, True)
                             MainForm.p.Refresh()
@@ -505,9 +505,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Rotate the figure clockwise by a right angle, that is, a quarter turn, or 90 degrees."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Rotate the figure clockwise by a right angle, that is, a quarter turn, or 90 degrees."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.GreenYellow, Color.GreenYellow, 2, 180 * FontScale, 3, -180)
                             att_rotaz_pol_reg_ret_ok(-90, 5, 15, True)
@@ -519,9 +519,9 @@ Module Lesson40
                 Select Case sotto_es
                     Case 1
                         If memorizza(, , , , , , , , , , , True) = "inizio" Then
-                            Dim y_testo As Object = "Perform a counterclockwise rotation of a straight angle, that is, a half turn (180 degrees)."
-                            Dim y_istr As Object = spieg_rotaz_pol_reg_ret_ok
-                            p_cons8(y_testo, 110, 12, 10, 2, True, y_istr, 1)
+                            Dim testo As Object = "Perform a counterclockwise rotation of a straight angle, that is, a half turn (180 degrees)."
+                            Dim spieg As Object = spieg_rotaz_pol_reg_ret_ok
+                            p_cons8(testo, 110, 12, 10, 2, True, spieg, 1)
 
                             crea_poligono_pieno(270 * rs, 220 * FontScale, Color.GreenYellow, Color.GreenYellow, 2, 180 * FontScale, 3, -90)
 
