@@ -155,18 +155,18 @@ Module Lesson51
                     ' Three cards are built, matching the three answers and three indices passed
                     ' below.
                     p_t_7({35}, {550}, calc_posx(5, 68, 3, 1), calc_posy(400, 40, 3, 1), {"1/3 (one third) of the line segment is .. cm long.", "2/3 (two thirds) of the line segment are .. cm long.", "3/3 (three thirds) of the line segment are .. cm long."}, 14, {Color.Yellow})
-                    Dim va, vb
+                    Dim risposte, posti
 
                     ' The answers are 1/3 = 8, 2/3 = 16 and 3/3 = 24 cm, in the same order as the
                     ' sentences.
-                    va = {"8", "16", "24"}
+                    risposte = {"8", "16", "24"}
                     ' Each answer goes to the card with the same position: "8" to card 1, "16" to
                     ' card 2, "24" to card 3.
-                    vb = {1, 2, 3}
+                    posti = {1, 2, 3}
 
                     ' All four arrays hold one entry per card, in card order. Adding a sentence
                     ' means adding an entry to each of them.
-                    att_scrivi_tab_mezzo_t_6(va, vb, Cards, {" cm long.", " cm long.", " cm long."}, {2, 2, 2}, True)
+                    att_scrivi_tab_mezzo_t_6(risposte, posti, Cards, {" cm long.", " cm long.", " cm long."}, {2, 2, 2}, True)
 
 
                 End If
@@ -207,13 +207,13 @@ Module Lesson51
                     p_linea_spezz_2({460, 460}, {30.0, 50.0}, Color.Red, 3)
 
                     p_t_7({35}, {550}, calc_posx(5, 68, 3, 1), calc_posy(400, 40, 3, 1), {"1/8 (one eighth) of this line segment is .. cm long.", "3/8 (three eighths) of this line segment are .. cm long.", "7/8 (seven eighths) of this line segment are .. cm long."}, 14, {Color.Yellow})
-                    Dim va, vb
+                    Dim risposte, posti
 
                     ' The answers are 1/8 = 3, 3/8 = 9 and 7/8 = 21 cm.
-                    va = {"3", "9", "21"}
-                    vb = {1, 2, 3}
+                    risposte = {"3", "9", "21"}
+                    posti = {1, 2, 3}
 
-                    att_scrivi_tab_mezzo_t_6(va, vb, Cards, {" cm long.", " cm long.", " cm long."}, {2, 2, 2}, True)
+                    att_scrivi_tab_mezzo_t_6(risposte, posti, Cards, {" cm long.", " cm long.", " cm long."}, {2, 2, 2}, True)
 
 
                 End If
