@@ -262,18 +262,18 @@ Module Lesson51
             ElseIf sotto_es = 2 Then
 
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mm
-                Dim varpsx
-                Dim li
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pf = False
                 ' This is the reference width in screen units, 480·rs. With rs = 1 it is 480,
                 ' which is 24 cm.
-                varCla_mm = 520 * rs - 40 * rs
+                lung_rif = 520 * rs - 40 * rs
                 ' One third is 160·rs. With rs = 1 that is 160 units, which is 8 cm.
-                varpsx = varCla_mm / 3
+                lung_chiesta = lung_rif / 3
                 ' This length is signed. A segment whose second click lies left of the first gives
                 ' a negative value and cannot match the positive target.
-                li = CLICCX(1) - CLICCX(0)
+                lung_disegnata = CLICCX(1) - CLICCX(0)
 
                 ' Both memorizza calls always run, because And does not short-circuit. The length
                 ' check happens only when the first call returns "ok" and the second returns
@@ -282,7 +282,7 @@ Module Lesson51
                         And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     ' The tolerance is under 5 screen units and is not scaled by rs. With rs = 1
                     ' and a target of 160, a length of 156 passes (4 < 5) and 155 fails.
-                    If Math.Abs(li - varpsx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         ' Only the horizontal span counts as the length. The two clicks must also
                         ' differ by less than 5 units in y, so the segment has to be almost
                         ' horizontal.
@@ -330,17 +330,17 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mm
-                Dim varpsx
-                Dim li
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pf = False
-                varCla_mm = 520 * rs - 40 * rs
+                lung_rif = 520 * rs - 40 * rs
                 ' One quarter is 120·rs, which is 6 cm when rs = 1.
-                varpsx = varCla_mm / 4
-                li = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif / 4
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(li - varpsx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
                         End If
@@ -374,17 +374,17 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mm
-                Dim varpsx
-                Dim li
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pf = False
-                varCla_mm = 520 * rs - 40 * rs
+                lung_rif = 520 * rs - 40 * rs
                 ' One sixth is 80·rs, which is 4 cm when rs = 1.
-                varpsx = varCla_mm / 6
-                li = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif / 6
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(li - varpsx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
                         End If
@@ -420,17 +420,17 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mm
-                Dim varpsx
-                Dim li
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pf = False
-                varCla_mm = 520 * rs - 40 * rs
+                lung_rif = 520 * rs - 40 * rs
                 ' Two thirds are 320·rs, which is 16 cm when rs = 1.
-                varpsx = varCla_mm * 2 / 3
-                li = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif * 2 / 3
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(li - varpsx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
                         End If
@@ -465,17 +465,17 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mm
-                Dim varpsx
-                Dim li
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pf = False
-                varCla_mm = 520 * rs - 40 * rs
+                lung_rif = 520 * rs - 40 * rs
                 ' Three quarters are 360·rs, which is 18 cm when rs = 1.
-                varpsx = varCla_mm * 3 / 4
-                li = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif * 3 / 4
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(li - varpsx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pf = True
                         End If
@@ -536,21 +536,21 @@ Module Lesson51
             ElseIf sotto_es = 2 Then
 
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mmm
-                Dim varpszx
-                Dim liii
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pff = False
                 ' This is the reference width in screen units, 240·rs.
-                varCla_mmm = 280 * rs - 40 * rs
+                lung_rif = 280 * rs - 40 * rs
                 ' 4/3 of 240 is 320·rs, which is 16 cm when rs = 1.
-                varpszx = varCla_mmm * 4 / 3
-                liii = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif * 4 / 3
+                lung_disegnata = CLICCX(1) - CLICCX(0)
 
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                         And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     ' The same tolerance of under 5 units applies even though the targets here are
                     ' longer.
-                    If Math.Abs(liii - varpszx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
                         End If
@@ -587,17 +587,17 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mmm
-                Dim varpszx
-                Dim liii
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pff = False
-                varCla_mmm = 280 * rs - 40 * rs
+                lung_rif = 280 * rs - 40 * rs
                 ' 5/3 of 240 is 400·rs, which is 20 cm when rs = 1.
-                varpszx = varCla_mmm * 5 / 3
-                liii = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif * 5 / 3
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(liii - varpszx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
                         End If
@@ -631,17 +631,17 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mmm
-                Dim varpszx
-                Dim liii
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pff = False
-                varCla_mmm = 280 * rs - 40 * rs
+                lung_rif = 280 * rs - 40 * rs
                 ' 7/4 of 240 is 420·rs, which is 21 cm when rs = 1.
-                varpszx = varCla_mmm * 7 / 4
-                liii = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif * 7 / 4
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(liii - varpszx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
                         End If
@@ -677,18 +677,18 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mmm
-                Dim varpszx
-                Dim liii
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pff = False
-                varCla_mmm = 280 * rs - 40 * rs
+                lung_rif = 280 * rs - 40 * rs
                 ' 6/3 of 240 is 480·rs, which is 24 cm, the full width of the exercise 4
                 ' reference.
-                varpszx = varCla_mmm * 6 / 3
-                liii = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif * 6 / 3
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(liii - varpszx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
                         End If
@@ -723,18 +723,18 @@ Module Lesson51
                 End If
             ElseIf sotto_es = 2 Then
                 att_linea_spezz_speciale(0, 0, 0)
-                Dim varCla_mmm
-                Dim varpszx
-                Dim liii
+                Dim lung_rif
+                Dim lung_chiesta
+                Dim lung_disegnata
                 Dim pff = False
-                varCla_mmm = 280 * rs - 40 * rs
+                lung_rif = 280 * rs - 40 * rs
                 ' 8/4 also gives 480·rs, which is 24 cm. This is the same target as 6/3, reached
                 ' through a different fraction.
-                varpszx = varCla_mmm * 8 / 4
-                liii = CLICCX(1) - CLICCX(0)
+                lung_chiesta = lung_rif * 8 / 4
+                lung_disegnata = CLICCX(1) - CLICCX(0)
                 If memorizza(, , , , , , , , , , , True) = "ok" _
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
-                    If Math.Abs(liii - varpszx) < 5 Then
+                    If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
                             pff = True
                         End If
