@@ -41,16 +41,16 @@ Module Lesson47
                     '
                     ' FASE 2: SCRITTURA DEI DATI
                     '
-                    Dim d_0007, d_0008, d_0009 As Object
-                    Dim d_0012 As Object
-                    Dim d_00010 As Object
-                    d_0007 = "Revenue from one computer = "
-                    d_0008 = "Fraction of the revenue that represents the cost = "
-                    d_0009 = "Pages in the sticker album = "
-                    d_00010 = "Paolo's stickers = "
-                    d_0012 = "The cost of one computer is ....... euros."
-                    Dim den_d As Object
-                    den_d = "The profit on each computer is ....... euros."
+                    Dim testo_dato1, testo_dato2, testo_dato3 As Object
+                    Dim testo_risp1 As Object
+                    Dim testo_dato4 As Object
+                    testo_dato1 = "Revenue from one computer = "
+                    testo_dato2 = "Fraction of the revenue that represents the cost = "
+                    testo_dato3 = "Pages in the sticker album = "
+                    testo_dato4 = "Paolo's stickers = "
+                    testo_risp1 = "The cost of one computer is ....... euros."
+                    Dim testo_risp2 As Object
+                    testo_risp2 = "The profit on each computer is ....... euros."
                     Dim font_t_, dim_tx_, price_t_, pos_x_tx_, pos_y_tx_ As Object
                     Dim en_tx_, font_fo_tx_, pos_x_sfo_, pos_y_sfo_ As Object
                     Dim dim_fo_tx_ As Object
@@ -59,7 +59,7 @@ Module Lesson47
                     font_t_ = {New Font("arial", 12 * FontScale, FontStyle.Bold)}
                     dim_tx_ = {28}
                     en_tx_ = {
-                        d_0007, d_0008, d_0009, d_00010, d_0012, den_d
+                        testo_dato1, testo_dato2, testo_dato3, testo_dato4, testo_risp1, testo_risp2
                     }
                     ' The six lists are parallel to en_tx_: one flag and one position per text. In
                     ' the second exercise, price_t_, pos_x_tx_ and pos_y_tx_ shrink to five
@@ -486,13 +486,13 @@ Module Lesson47
                     '
                     ' FASE 2: SCRITTURA DEI DATI
                     '
-                    Dim d_0007, d_0008, d_0009, d_00010 As Object
-                    Dim d_0012 As Object
-                    d_0007 = "Revenue from one television = "
-                    d_0008 = "Fraction of the revenue that represents the cost = "
-                    d_0009 = "Cost of a large classroom = "
-                    d_00010 = "Cost of a small classroom = "
-                    d_0012 = "The profit on each television is ....... euros."
+                    Dim testo_dato1, testo_dato2, testo_dato3, testo_dato4 As Object
+                    Dim testo_risp1 As Object
+                    testo_dato1 = "Revenue from one television = "
+                    testo_dato2 = "Fraction of the revenue that represents the cost = "
+                    testo_dato3 = "Cost of a large classroom = "
+                    testo_dato4 = "Cost of a small classroom = "
+                    testo_risp1 = "The profit on each television is ....... euros."
                     Dim font_t_, dim_tx_, price_t_, pos_x_tx_, pos_y_tx_ As Object
                     Dim en_tx_, font_fo_tx_, pos_x_sfo_, pos_y_sfo_ As Object
                     Dim dim_fo_tx_ As Object
@@ -501,7 +501,7 @@ Module Lesson47
                     font_t_ = {New Font("arial", 12 * FontScale, FontStyle.Bold)}
                     dim_tx_ = {28}
                     en_tx_ = {
-                        d_0007, d_0008, d_0009, d_00010, d_0012
+                        testo_dato1, testo_dato2, testo_dato3, testo_dato4, testo_risp1
                     }
                     price_t_ = {1, 1, 1, 1, 1}
                     pos_x_tx_ = {450, 450, 300, 300, 550}
