@@ -16,7 +16,7 @@ Partial Module Lesson56
 
     End Sub
 
-    Public Sub prep_int()   'ok
+    Public Sub prep_int()
 
 
         ' These match the number of steps (Case branches) in esercizio01 (8) and esercizio02 (7).
