@@ -32,9 +32,9 @@ Module Lesson16
                                 Dim fo_test() As Font = {New Font("arial", 12 * FontScale, FontStyle.Bold)}
                                 ' larghezze, posx and posy hold one entry per label in testi,
                                 ' five here for a0 to a4. A new label needs an entry in each.
-                                Dim larghezze() As Integer = {300, 300, 300, 550, 550} 'Colonna
+                                Dim larghezze() As Integer = {300, 300, 300, 550, 550}
                                 Dim altezze() As Integer = {28}
-                                Dim posx As Integer() = {1, 1, 1, 1, 1} 'Numero di caratteri per ogni riga.
+                                Dim posx As Integer() = {1, 1, 1, 1, 1}
                                 Dim posy() As Integer = {250, 280, 310, 540, 570}
                                 Dim cl_matxt() As Color = {Color.Yellow}
                                 Dim testi(4) As Object

@@ -378,7 +378,7 @@ Module Lesson22
                             Dim vuota As String = "" : Dim t1 As String = "8+4=12" : Dim t2 As String = "12-4=8" : Dim t3 As String = "24+12=36" : Dim t4 As String = "36-12=24" : Dim t5 As String = "123+105=228" : Dim t6 As String = "228-105=123" : Dim t7 As String = "369+258=627" : Dim t8 As String = "627-258=369" : Dim t9 As String = "456+345=801" : Dim t10 As String = "801-345=456" : Dim t11 As String = "1200+1400=2600" : Dim t12 As String = "2600-1400=1200" : Dim t13 As String = "34.2+21.2=55.4" : Dim t14 As String = "55.4-21.2=34.2" : Dim t15 As String = "3.2+4.3=7.5" : Dim t16 As String = "7.5-4.3=3.2"
                             ' The additions sit at odd positions and the pupil's answers at even
                             ' positions. Position 2 is filled with t2 as the worked example. The
-                            ' other even positions hold the empty vuota and are the ones to fill.
+                            ' other even positions hold vuota, the empty text, and are the ones to fill.
                             Dim t() As String = {t1, t2, t3, vuota, t5, vuota, t7, vuota, t9, vuota, t11, vuota, t13, vuota, t15, vuota}
                             p_t(altez, larg, t, px, py, col, col1, fonts)
                             Dim t17 As String = Choose(ActiveStep, "24+145=169", "135+123=258", "108+100=208")
