@@ -265,7 +265,7 @@ Module Lesson51
                 Dim lung_rif
                 Dim lung_chiesta
                 Dim lung_disegnata
-                Dim pf = False
+                Dim giusto = False
                 ' This is the reference width in screen units, 480·rs. With rs = 1 it is 480,
                 ' which is 24 cm.
                 lung_rif = 520 * rs - 40 * rs
@@ -287,18 +287,18 @@ Module Lesson51
                         ' differ by less than 5 units in y, so the segment has to be almost
                         ' horizontal.
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
-                            pf = True
+                            giusto = True
                         End If
                     End If
 
-                    If pf <> True Then
+                    If giusto <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Draw a line segment that is one third the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Draw a line segment that is one third the length of the one shown.", 100, 12)
                         ' Staying on sub-step 2 lets the pupil correct the drawing and be checked
                         ' again.
                         sotto_es = 2
                     End If
-                    If pf = True Then
+                    If giusto = True Then
                         esatto()
                         ' On a correct drawing the step moves to sub-step 3, whose branch below
                         ' calls fine().
@@ -333,7 +333,7 @@ Module Lesson51
                 Dim lung_rif
                 Dim lung_chiesta
                 Dim lung_disegnata
-                Dim pf = False
+                Dim giusto = False
                 lung_rif = 520 * rs - 40 * rs
                 ' One quarter is 120·rs, which is 6 cm when rs = 1.
                 lung_chiesta = lung_rif / 4
@@ -342,16 +342,16 @@ Module Lesson51
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
-                            pf = True
+                            giusto = True
                         End If
                     End If
 
-                    If pf <> True Then
+                    If giusto <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Now draw a line segment that is one quarter the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Now draw a line segment that is one quarter the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
-                    If pf = True Then
+                    If giusto = True Then
                         esatto()
                         p_inizio(3, True)
                     End If
@@ -377,7 +377,7 @@ Module Lesson51
                 Dim lung_rif
                 Dim lung_chiesta
                 Dim lung_disegnata
-                Dim pf = False
+                Dim giusto = False
                 lung_rif = 520 * rs - 40 * rs
                 ' One sixth is 80·rs, which is 4 cm when rs = 1.
                 lung_chiesta = lung_rif / 6
@@ -386,17 +386,17 @@ Module Lesson51
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
-                            pf = True
+                            giusto = True
                         End If
                     End If
 
 
-                    If pf <> True Then
+                    If giusto <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Now draw a line segment that is one sixth the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Now draw a line segment that is one sixth the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
-                    If pf = True Then
+                    If giusto = True Then
                         esatto()
                         p_inizio(3, True)
                     End If
@@ -423,7 +423,7 @@ Module Lesson51
                 Dim lung_rif
                 Dim lung_chiesta
                 Dim lung_disegnata
-                Dim pf = False
+                Dim giusto = False
                 lung_rif = 520 * rs - 40 * rs
                 ' Two thirds are 320·rs, which is 16 cm when rs = 1.
                 lung_chiesta = lung_rif * 2 / 3
@@ -432,17 +432,17 @@ Module Lesson51
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
-                            pf = True
+                            giusto = True
                         End If
                     End If
 
 
-                    If pf <> True Then
+                    If giusto <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Now draw a line segment that is two thirds the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Now draw a line segment that is two thirds the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
-                    If pf = True Then
+                    If giusto = True Then
                         esatto()
                         p_inizio(3, True)
                     End If
@@ -468,7 +468,7 @@ Module Lesson51
                 Dim lung_rif
                 Dim lung_chiesta
                 Dim lung_disegnata
-                Dim pf = False
+                Dim giusto = False
                 lung_rif = 520 * rs - 40 * rs
                 ' Three quarters are 360·rs, which is 18 cm when rs = 1.
                 lung_chiesta = lung_rif * 3 / 4
@@ -477,17 +477,17 @@ Module Lesson51
                     And memorizza(, , , , , , , , , , , , , True) = "mousedown" Then
                     If Math.Abs(lung_disegnata - lung_chiesta) < 5 Then
                         If Math.Abs(CLICCY(0) - CLICCY(1)) < 5 Then
-                            pf = True
+                            giusto = True
                         End If
                     End If
 
 
-                    If pf <> True Then
+                    If giusto <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Now draw a line segment that is three quarters the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Now draw a line segment that is three quarters the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
-                    If pf = True Then
+                    If giusto = True Then
                         esatto()
                         p_inizio(3, True)
                     End If
@@ -558,7 +558,7 @@ Module Lesson51
 
                     If pff <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Draw a line segment that is 4/3 the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Draw a line segment that is 4/3 the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
                     If pff = True Then
@@ -605,7 +605,7 @@ Module Lesson51
 
                     If pff <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Draw a line segment that is 5/3 the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Draw a line segment that is 5/3 the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
                     If pff = True Then
@@ -650,7 +650,7 @@ Module Lesson51
 
                     If pff <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Draw a line segment that is 7/4 the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Draw a line segment that is 7/4 the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
                     If pff = True Then
@@ -697,7 +697,7 @@ Module Lesson51
 
                     If pff <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Draw a line segment that is 6/3 the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Draw a line segment that is 6/3 the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
                     If pff = True Then
@@ -743,7 +743,7 @@ Module Lesson51
 
                     If pff <> True Then
                         errore()
-                        p_cons3_2("Incorrect. Correct it using the Spacebar." & Chr(13) & "Draw a line segment that is 8/4 the length of the one shown.", 100, 12)
+                        p_cons3_2("Incorrect. Correct it using the Spacebar." & vbCr & "Draw a line segment that is 8/4 the length of the one shown.", 100, 12)
                         sotto_es = 2
                     End If
                     If pff = True Then

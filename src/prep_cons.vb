@@ -60,7 +60,7 @@ Public Module prep_cons
         End With
     End Sub
 
-    ' The text with every line break as vbCrLf (the lessons also break lines with a lone Chr(13)).
+    ' The text with every line break as vbCrLf (the lessons also break lines with a lone vbCr).
     Private Function a_capo(ByVal testo As Object) As String
         Return CStr(If(testo, "")).Replace(vbCrLf, vbLf).Replace(vbCr, vbLf).Replace(vbLf, vbCrLf)
     End Function
