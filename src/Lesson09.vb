@@ -16,12 +16,12 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 1
                     Case 1
-                        Dim txt_testo, sizet, txt_tb, txt_em
-                        sizet = memorizza(, , , , , , , , , , , True)
+                        Dim txt_testo, tag, txt_tb, txt_em
+                        tag = memorizza(, , , , , , , , , , , True)
                         txt_tb = memorizza(, , , , , , , , , , , , , True)
                         ' The set and its triangles are built only when memorizza reports
                         ' "inizio". Any other value leaves the screen as it is for this sub-step.
-                        If sizet = "inizio" Then
+                        If tag = "inizio" Then
                             txt_testo = "From this set of triangles, form the subset of equilateral triangles (there are 2). Equilateral triangles have all sides of the same length. To move the elements into the set, see the explanations beside it."
                             txt_em = spieg_spost_im
                             'crea blocchetto di testo
@@ -66,10 +66,10 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 2
                     Case 1
-                        Dim txt_testo, sizet, txt_tb, txt_em
-                        sizet = memorizza(, , , , , , , , , , , True)
+                        Dim txt_testo, tag, txt_tb, txt_em
+                        tag = memorizza(, , , , , , , , , , , True)
                         txt_tb = memorizza(, , , , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        If tag = "inizio" Then
                             txt_testo = "From this set of triangles, form the subset of isosceles triangles (there are 6). Isosceles triangles have two sides of the same length."
                             txt_em = spieg_spost_im
                             'crea blocchetto di testo
@@ -108,10 +108,10 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 3
                     Case 1
-                        Dim txt_testo, sizet, txt_tb, txt_em
-                        sizet = memorizza(, , , , , , , , , , , True)
+                        Dim txt_testo, tag, txt_tb, txt_em
+                        tag = memorizza(, , , , , , , , , , , True)
                         txt_tb = memorizza(, , , , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        If tag = "inizio" Then
                             txt_testo = "From this set of triangles, form the subset of scalene triangles (there are 6). Scalene triangles have all sides of different lengths."
                             txt_em = spieg_spost_im
                             'crea blocchetto di testo
@@ -157,7 +157,7 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 4
                     Case 1
-                        Dim txt_testo21, sizet, txt_em1
+                        Dim txt_testo21, tag, txt_em1
                         Dim posx()
                         Dim posy(0) As Integer
                         Dim img_argomento()
@@ -165,8 +165,8 @@ Module Lesson09
                         Dim scala() As Double
                         Dim testo1()
 
-                        sizet = memorizza(, , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        tag = memorizza(, , , , , , , , , , , True)
+                        If tag = "inizio" Then
 
                             Dim px, py
                             'prepara item_cb
@@ -246,7 +246,7 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 5
                     Case 1
-                        Dim txt_testo31, sizet, txt_em1
+                        Dim txt_testo31, tag, txt_em1
                         Dim posx()
                         Dim posy(0) As Integer
                         Dim px
@@ -255,8 +255,8 @@ Module Lesson09
                         Dim scala() As Double
                         Dim largh_t() As Integer, altez_t() As Integer, posx_t() As Integer
 
-                        sizet = memorizza(, , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        tag = memorizza(, , , , , , , , , , , True)
+                        If tag = "inizio" Then
 
                             'togli gli elemeti usati finora
                             scarica_es()
@@ -318,10 +318,10 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 6
                     Case 1
-                        Dim txt_testo, sizet, txt_tb, txt_em
-                        sizet = memorizza(, , , , , , , , , , , True)
+                        Dim txt_testo, tag, txt_tb, txt_em
+                        tag = memorizza(, , , , , , , , , , , True)
                         txt_tb = memorizza(, , , , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        If tag = "inizio" Then
                             txt_testo = "From this set of triangles, form the subset of obtuse triangles. Obtuse triangles have one obtuse angle, meaning greater than 90 degrees. To move the elements into the set, see the explanations beside it."
                             txt_em = spieg_spost_im
                             'crea blocchetto di testo
@@ -360,10 +360,10 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 7
                     Case 1
-                        Dim txt_testo, sizet, txt_tb, txt_em
-                        sizet = memorizza(, , , , , , , , , , , True)
+                        Dim txt_testo, tag, txt_tb, txt_em
+                        tag = memorizza(, , , , , , , , , , , True)
                         txt_tb = memorizza(, , , , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        If tag = "inizio" Then
                             txt_testo = "From this set of triangles, form the subset of right triangles (there are 4). Right triangles have one right angle, meaning equal to 90 degrees. To move the elements into the set, see the explanations beside it."
                             txt_em = spieg_spost_im
                             'crea blocchetto di testo
@@ -402,10 +402,10 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 8
                     Case 1
-                        Dim txt_testo, sizet, txt_tb, txt_em
-                        sizet = memorizza(, , , , , , , , , , , True)
+                        Dim txt_testo, tag, txt_tb, txt_em
+                        tag = memorizza(, , , , , , , , , , , True)
                         txt_tb = memorizza(, , , , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        If tag = "inizio" Then
                             txt_testo = "From this set of triangles, form the subset of acute triangles (there are 6). Acute triangles have all three acute angles, meaning less than 90 degrees. To move the elements into the set, see the explanations beside it."
                             txt_em = spieg_spost_im
                             'crea blocchetto di testo
@@ -444,7 +444,7 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 9
                     Case 1
-                        Dim txt_testo41, sizet, txt_em1
+                        Dim txt_testo41, tag, txt_em1
                         Dim posx()
                         Dim posy(0) As Integer
                         Dim img_argomento()
@@ -452,8 +452,8 @@ Module Lesson09
                         Dim scala() As Double
                         Dim testo1()
 
-                        sizet = memorizza(, , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        tag = memorizza(, , , , , , , , , , , True)
+                        If tag = "inizio" Then
 
                             Dim px, py
                             'prepara item_cb
@@ -528,7 +528,7 @@ Module Lesson09
 
                 Select Case sotto_es 'eserc= 10
                     Case 1
-                        Dim txt_testo51, sizet, txt_em1
+                        Dim txt_testo51, tag, txt_em1
                         Dim posx()
                         Dim posy(0) As Integer
                         Dim px
@@ -537,8 +537,8 @@ Module Lesson09
                         Dim scala() As Double
                         Dim largh_t() As Integer, altez_t() As Integer, posx_t() As Integer
 
-                        sizet = memorizza(, , , , , , , , , , , True)
-                        If sizet = "inizio" Then
+                        tag = memorizza(, , , , , , , , , , , True)
+                        If tag = "inizio" Then
 
                             'togli gli elemeti usati finora
                             scarica_es()
