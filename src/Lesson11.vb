@@ -21,15 +21,15 @@ Module Lesson11
                         ' argument True, returns "inizio". On any other result this call lays out
                         ' nothing.
                         If es = "inizio" Then
-                            Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
+                            Dim a1, a2, altez, largh, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
                             a1 = "Write in the label on the right the same number as in the label on the left, removing the final zero, and then press 'Enter'."
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 14, 12, 8, True, a2, 2)
 
                             'scrittura casella di testo
-                            co = {120}
-                            ft = {50}
+                            largh = {120}
+                            altez = {50}
                             ' The last two arguments, 1 and 2, match the two entries of testo: the
                             ' given number and the empty answer box.
                             npos_x = calc_posx(110, 150, 1, 2)
@@ -38,7 +38,7 @@ Module Lesson11
                             fo = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
                             c = {Color.Yellow}
                             b = {Color.Black}
-                            p_t8(ft, co, testo, npos_x, npos_y, c, b, fo)
+                            p_t8(altez, largh, testo, npos_x, npos_y, c, b, fo)
 
                             'attivazione scrittura
                             Dim po_sc = {2}, va_sc = {"32"}
@@ -137,22 +137,22 @@ Module Lesson11
                         es = memorizza(, , , , , , , , , , , True)
                         press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
-                            Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
+                            Dim a1, a2, altez, largh, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
                             a1 = "Write in the label on the right the same number as in the label on the left, removing the final zero, and then press 'Enter'."
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 14, 12, 8, True, a2, 2)
 
                             'scrittura casella di testo
-                            co = {120}
-                            ft = {50}
+                            largh = {120}
+                            altez = {50}
                             npos_x = calc_posx(110, 150, 1, 2)
                             npos_y = calc_posy(170, 38, 1, 2)
                             testo = {"5430", ""}
                             fo = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
                             c = {Color.Yellow}
                             b = {Color.Black}
-                            p_t8(ft, co, testo, npos_x, npos_y, c, b, fo)
+                            p_t8(altez, largh, testo, npos_x, npos_y, c, b, fo)
 
                             'attivazione scrittura
                             Dim po_sc = {2}, va_sc = {"543"}
@@ -352,15 +352,15 @@ Module Lesson11
                         es = memorizza(, , , , , , , , , , , True)
                         press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
-                            Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
+                            Dim a1, a2, altez, largh, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
                             a1 = "Write in the label on the right the same number as in the label on the left, placing the dot on the last digit — that is, after the 3 — and then press 'Enter'."
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 14, 12, 8, True, a2, 2)
 
                             'scrittura casella di testo
-                            co = {120}
-                            ft = {50}
+                            largh = {120}
+                            altez = {50}
                             npos_x = calc_posx(110, 150, 1, 2)
                             npos_y = calc_posy(170, 38, 1, 2)
                             ' 432 has no final zero to remove, so dividing by 10 places the dot
@@ -369,7 +369,7 @@ Module Lesson11
                             fo = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
                             c = {Color.Yellow}
                             b = {Color.Black}
-                            p_t8(ft, co, testo, npos_x, npos_y, c, b, fo)
+                            p_t8(altez, largh, testo, npos_x, npos_y, c, b, fo)
 
                             'attivazione scrittura
                             Dim po_sc = {2}, va_sc = {"43.2"}
@@ -491,22 +491,22 @@ Module Lesson11
                         es = memorizza(, , , , , , , , , , , True)
                         press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
-                            Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
+                            Dim a1, a2, altez, largh, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
                             a1 = "Write in the label on the right the same number as in the label on the left, placing the dot on the last digit — that is, after the 3 — and then press 'Enter'."
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 14, 12, 8, True, a2, 2)
 
                             'scrittura casella di testo
-                            co = {120}
-                            ft = {50}
+                            largh = {120}
+                            altez = {50}
                             npos_x = calc_posx(110, 150, 1, 2)
                             npos_y = calc_posy(170, 38, 1, 2)
                             testo = {"7531", ""}
                             fo = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
                             c = {Color.Yellow}
                             b = {Color.Black}
-                            p_t8(ft, co, testo, npos_x, npos_y, c, b, fo)
+                            p_t8(altez, largh, testo, npos_x, npos_y, c, b, fo)
 
                             'attivazione scrittura
                             Dim po_sc = {2}, va_sc = {"753.1"}
@@ -755,22 +755,22 @@ Module Lesson11
                         es = memorizza(, , , , , , , , , , , True)
                         press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
-                            Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
+                            Dim a1, a2, altez, largh, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
                             a1 = "Write in the label on the right the same number as in the label on the left, moving the dot one place to the left — that is, after the 4 — and then press 'Enter'."
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 14, 12, 8, True, a2, 2)
 
                             'scrittura casella di testo
-                            co = {120}
-                            ft = {50}
+                            largh = {120}
+                            altez = {50}
                             npos_x = calc_posx(110, 150, 1, 2)
                             npos_y = calc_posy(170, 38, 1, 2)
                             testo = {"43.2", ""}
                             fo = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
                             c = {Color.Yellow}
                             b = {Color.Black}
-                            p_t8(ft, co, testo, npos_x, npos_y, c, b, fo)
+                            p_t8(altez, largh, testo, npos_x, npos_y, c, b, fo)
 
                             'attivazione scrittura
                             Dim po_sc = {2}, va_sc = {"4.32"}
@@ -891,22 +891,22 @@ Module Lesson11
                         es = memorizza(, , , , , , , , , , , True)
                         press_invio = memorizza(, , , , , , , , , , , , , True)
                         If es = "inizio" Then
-                            Dim a1, a2, ft, co, npos_x, npos_y, testo, fo, c, b
+                            Dim a1, a2, altez, largh, npos_x, npos_y, testo, fo, c, b
                             'scrittura di una spiegazione
                             a1 = "Write in the label on the right the same number as in the label on the left, moving the dot one place to the left — that is, after the 5 — and then press 'Enter'."
                             a2 = prep_testo.spieg_scrivi_tab_t_3
                             p_cons8(a1, 110, 14, 12, 8, True, a2, 2)
 
                             'scrittura casella di testo
-                            co = {120}
-                            ft = {50}
+                            largh = {120}
+                            altez = {50}
                             npos_x = calc_posx(110, 150, 1, 2)
                             npos_y = calc_posy(170, 38, 1, 2)
                             testo = {"753.1", ""}
                             fo = {New Font("arial", 24 * FontScale, FontStyle.Bold)}
                             c = {Color.Yellow}
                             b = {Color.Black}
-                            p_t8(ft, co, testo, npos_x, npos_y, c, b, fo)
+                            p_t8(altez, largh, testo, npos_x, npos_y, c, b, fo)
 
                             'attivazione scrittura
                             Dim po_sc = {2}, va_sc = {"75.31"}
