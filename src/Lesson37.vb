@@ -80,7 +80,7 @@ Module Lesson37
                                 prep_cons.p_cons3(rt, prep_testo.spieg_scrivi, 2)
                                 ' The expected entries go to cards 1 and 2 in order: the side with
                                 ' its unit, then the price per metre.
-                                attiva_scrivi.att_scrivi_tab_ucase_t_3(({"12dm", "€12"}), {1, 2}, Cards, True)
+                                attiva_scrivi.att_scrivi_tab_ucase_t_3({"12dm", "€12"}, {1, 2}, Cards, True)
 
                             Case Else
                         End Select
@@ -103,7 +103,7 @@ Module Lesson37
                                 ' Index 1 selects the first of the three white boxes prepared in
                                 ' step 1, at y 419, 454 and 489. Either factor order is accepted,
                                 ' and here the result 96 is part of the expected text.
-                                attiva_scrivi.att_scrivi_etich_mult_t2_3(({"12x8=96", "8x12=96"}), 1, True)
+                                attiva_scrivi.att_scrivi_etich_mult_t2_3({"12x8=96", "8x12=96"}, 1, True)
 
                             Case Else
 
@@ -111,7 +111,7 @@ Module Lesson37
                     Case Is > 1
 
                         ' Later sub-steps pass the same accepted answers again.
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(({"12x8=96", "8x12=96"}), 1, True)
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3({"12x8=96", "8x12=96"}, 1, True)
 
                     Case Else
                 End Select
@@ -128,14 +128,14 @@ Module Lesson37
                                 prep_cons.p_cons3(rt, "", 3)
                                 ' 96 dm / 10 = 9.6 m. The answer is accepted with or without a
                                 ' trailing "=".
-                                attiva_scrivi.att_scrivi_etich_mult_t2_3(({"96dm=9.6m", "96dm=9.6m="}), 2, True)
+                                attiva_scrivi.att_scrivi_etich_mult_t2_3({"96dm=9.6m", "96dm=9.6m="}, 2, True)
 
                             Case Else
                         End Select
 
                     Case Is > 1
 
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(({"96dm=9.6m", "96dm=9.6m="}), 2, True)
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3({"96dm=9.6m", "96dm=9.6m="}, 2, True)
 
                     Case Else
                 End Select
@@ -153,14 +153,14 @@ Module Lesson37
                                 ' There are four accepted entries: either factor order, each with
                                 ' or without "=". None contains the result, because the product is
                                 ' worked on the grid in step 6.
-                                attiva_scrivi.att_scrivi_etich_mult_t2_3(({"9.6x12", "9.6x12=", "12x9.6", "12x9.6="}), 3, True)
+                                attiva_scrivi.att_scrivi_etich_mult_t2_3({"9.6x12", "9.6x12=", "12x9.6", "12x9.6="}, 3, True)
 
                             Case Else
                         End Select
 
                     Case Is > 1
 
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(({"9.6x12", "9.6x12=", "12x9.6", "12x9.6="}), 3, True)
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3({"9.6x12", "9.6x12=", "12x9.6", "12x9.6="}, 3, True)
 
                     Case Else
                 End Select
@@ -366,7 +366,7 @@ Module Lesson37
                                 ' Lists all six orderings of the two 4.5 terms and the two 3.8
                                 ' terms, each with and without "=". The result is left out because
                                 ' the sum is worked on the grid in step 4.
-                                attiva_scrivi.att_scrivi_etich_mult_t2_3(({"4.5+4.5+3.8+3.8", "4.5+3.8+4.5+3.8", "4.5+3.8+3.8+4.5", "3.8+3.8+4.5+4.5", "3.8+4.5+4.5+3.8", "3.8+4.5+3.8+4.5", "4.5+4.5+3.8+3.8=", "4.5+3.8+4.5+3.8=", "4.5+3.8+3.8+4.5=", "3.8+3.8+4.5+4.5=", "3.8+4.5+4.5+3.8=", "3.8+4.5+3.8+4.5="}),
+                                attiva_scrivi.att_scrivi_etich_mult_t2_3({"4.5+4.5+3.8+3.8", "4.5+3.8+4.5+3.8", "4.5+3.8+3.8+4.5", "3.8+3.8+4.5+4.5", "3.8+4.5+4.5+3.8", "3.8+4.5+3.8+4.5", "4.5+4.5+3.8+3.8=", "4.5+3.8+4.5+3.8=", "4.5+3.8+3.8+4.5=", "3.8+3.8+4.5+4.5=", "3.8+4.5+4.5+3.8=", "3.8+4.5+3.8+4.5="},
                                                                1, True)
                             Case Else
                         End Select
@@ -441,7 +441,7 @@ Module Lesson37
                                 Dim rt = "Write the second operation in the second white box without the result and then press 'Enter'."
                                 prep_cons.p_cons3(rt, "", 3)
 
-                                attiva_scrivi.att_scrivi_etich_mult_t2_3(({"16.6-1.2", "16.6-1.2="}),
+                                attiva_scrivi.att_scrivi_etich_mult_t2_3({"16.6-1.2", "16.6-1.2="},
                                                                2, True)
                             Case Else
                         End Select
@@ -516,7 +516,7 @@ Module Lesson37
 
                                 ' Either factor order is accepted, with or without "=", and never
                                 ' with the result.
-                                attiva_scrivi.att_scrivi_etich_mult_t2_3(({"15.4x2.5", "15.4x2.5=", "2.5x15.4", "2.5x15.4="}),
+                                attiva_scrivi.att_scrivi_etich_mult_t2_3({"15.4x2.5", "15.4x2.5=", "2.5x15.4", "2.5x15.4="},
                                                                3, True)
 
                             Case Else
