@@ -28,16 +28,16 @@ Module Lesson47
                     testo01 = "Solve this problem using three operations. Press 'Continue' to begin."
                     t2_01 = ""
                     p_cons8(testo01, 90, 14, 12, 9, True, t2_01, 3)
-                    Dim dim_y_tx_p, pos_y_tx_p, font_tx_p, tip_pos_x_p, colore_b, wi_p, he_p, pos_x_p As Object
+                    Dim dim_y_tx_p, altez_rtb, tip_pos_x_p, posx_l, posy_rtb As Object
                     Dim colore_t_p, nome_tx_p, nome_cs_p As Object
                     dim_y_tx_p = 560
-                    pos_y_tx_p = 120
+                    altez_rtb = 120
                     tip_pos_x_p = 0
-                    pos_x_p = 90
+                    posy_rtb = 90
                     colore_t_p = Color.Yellow
                     nome_tx_p = "probl_37"
                     nome_cs_p = "f.i.n.e.37"
-                    p_rtb(pos_y_tx_p, dim_y_tx_p, tip_pos_x_p, pos_x_p, colore_t_p, nome_tx_p, nome_cs_p)
+                    p_rtb(altez_rtb, dim_y_tx_p, tip_pos_x_p, posy_rtb, colore_t_p, nome_tx_p, nome_cs_p)
                     '
                     ' FASE 2: SCRITTURA DEI DATI
                     '
@@ -51,49 +51,49 @@ Module Lesson47
                     testo_risp1 = "The cost of one computer is ....... euros."
                     Dim testo_risp2 As Object
                     testo_risp2 = "The profit on each computer is ....... euros."
-                    Dim font_t_, dim_tx_, price_t_, pos_x_tx_, pos_y_tx_ As Object
-                    Dim en_tx_, font_fo_tx_, pos_x_sfo_, pos_y_sfo_ As Object
-                    Dim dim_fo_tx_ As Object
-                    Dim wi_tx_, he_tx_, pos_cx_tx_, len_tx_, bac_col_ As Object
-                    Dim ind_t_ As Object
+                    Dim font_t_, dim_tx_, posx_t, largh_t, pos_y_tx_ As Object
+                    Dim en_tx_, testi_r As Object
+                    Dim largh_r As Object
+                    Dim posx_r, posy_r, dim_font, bac_col_ As Object
+                    Dim col_testo As Object
                     font_t_ = {New Font("arial", 12 * FontScale, FontStyle.Bold)}
                     dim_tx_ = {28}
                     en_tx_ = {
                         testo_dato1, testo_dato2, testo_dato3, testo_dato4, testo_risp1, testo_risp2
                     }
                     ' The six lists are parallel to en_tx_: one flag and one position per text. In
-                    ' the second exercise, price_t_, pos_x_tx_ and pos_y_tx_ shrink to five
+                    ' the second exercise, posx_t, largh_t and pos_y_tx_ shrink to five
                     ' entries to match.
-                    price_t_ = {1, 1, 1, 1, 1, 1}
-                    pos_x_tx_ = {450, 450, 450, 450, 550, 550}
+                    posx_t = {1, 1, 1, 1, 1, 1}
+                    largh_t = {450, 450, 450, 450, 550, 550}
                     pos_y_tx_ = {250, 280, 310, 340, 540, 570}
                     bac_col_ = {Color.Yellow}
-                    ind_t_ = {Color.Black}
-                    p_t(dim_tx_, pos_x_tx_, en_tx_, price_t_, pos_y_tx_, bac_col_, ind_t_, font_t_)
+                    col_testo = {Color.Black}
+                    p_t(dim_tx_, largh_t, en_tx_, posx_t, pos_y_tx_, bac_col_, col_testo, font_t_)
                     ' The third and fourth data texts are created by p_t and then hidden at once,
                     ' so only cards 1, 2, 5 and 6 stay visible.
                     Cards(3).Visible = False
                     Cards(4).Visible = False
-                    dim_fo_tx_ = {250}
+                    largh_r = {250}
                     dim_tx_ = {30}
-                    wi_tx_ = {1, 1, 1}
-                    pos_cx_tx_ = {419, 454, 489}
+                    posx_r = {1, 1, 1}
+                    posy_r = {419, 454, 489}
                     bac_col_ = {Color.White}
-                    font_fo_tx_ = {"", "", ""}
-                    len_tx_ = 14
-                    p_t2_7(dim_fo_tx_, dim_tx_, wi_tx_, pos_cx_tx_, bac_col_, font_fo_tx_, len_tx_)
-                    Dim pos_y_grid_tx_p, pos_x_tx_p As Object
-                    pos_y_grid_tx_p = {100}
+                    testi_r = {"", "", ""}
+                    dim_font = 14
+                    p_t2_7(largh_r, dim_tx_, posx_r, posy_r, bac_col_, testi_r, dim_font)
+                    Dim largh_l, posy_l As Object
+                    largh_l = {100}
                     ' These Object variables held the single values already passed to p_rtb and
                     ' are now reused as arrays for p_l2_7. Swapping the order of the two calls
                     ' would change what p_rtb receives.
                     dim_y_tx_p = {20}
-                    wi_p = {1, 1, 1}
-                    pos_x_tx_p = {230, 400, 520}
+                    posx_l = {1, 1, 1}
+                    posy_l = {230, 400, 520}
                     colore_t_p = {Color.LightCyan}
                     nome_tx_p = {"Data", "Operations", "Answers"}
-                    len_tx_ = 10
-                    p_l2_7(dim_y_tx_p, pos_y_grid_tx_p, wi_p, pos_x_tx_p, nome_tx_p, len_tx_, colore_t_p)
+                    dim_font = 10
+                    p_l2_7(dim_y_tx_p, largh_l, posx_l, posy_l, nome_tx_p, dim_font, colore_t_p)
                     att_niente()
                 End If
             ElseIf kk > 1 Then
@@ -473,16 +473,16 @@ Module Lesson47
                     testo01 = "Solve this problem using three operations. Press 'Continue' to begin."
                     t2_01 = ""
                     p_cons8(testo01, 90, 14, 12, 9, True, t2_01, 3)
-                    Dim dim_y_tx_p, pos_y_tx_p, font_tx_p, tip_pos_x_p, colore_b, wi_p, he_p, pos_x_p As Object
+                    Dim dim_y_tx_p, altez_rtb, tip_pos_x_p, posx_l, posy_rtb As Object
                     Dim colore_t_p, nome_tx_p, nome_cs_p As Object
                     dim_y_tx_p = 560
-                    pos_y_tx_p = 100
+                    altez_rtb = 100
                     tip_pos_x_p = 0
-                    pos_x_p = 90
+                    posy_rtb = 90
                     colore_t_p = Color.Yellow
                     nome_tx_p = "probl_38"
                     nome_cs_p = "f.i.n.e.38"
-                    p_rtb(pos_y_tx_p, dim_y_tx_p, tip_pos_x_p, pos_x_p, colore_t_p, nome_tx_p, nome_cs_p)
+                    p_rtb(altez_rtb, dim_y_tx_p, tip_pos_x_p, posy_rtb, colore_t_p, nome_tx_p, nome_cs_p)
                     '
                     ' FASE 2: SCRITTURA DEI DATI
                     '
@@ -493,41 +493,41 @@ Module Lesson47
                     testo_dato3 = "Cost of a large classroom = "
                     testo_dato4 = "Cost of a small classroom = "
                     testo_risp1 = "The profit on each television is ....... euros."
-                    Dim font_t_, dim_tx_, price_t_, pos_x_tx_, pos_y_tx_ As Object
-                    Dim en_tx_, font_fo_tx_, pos_x_sfo_, pos_y_sfo_ As Object
-                    Dim dim_fo_tx_ As Object
-                    Dim wi_tx_, he_tx_, pos_cx_tx_, len_tx_, bac_col_ As Object
-                    Dim ind_t_ As Object
+                    Dim font_t_, dim_tx_, posx_t, largh_t, pos_y_tx_ As Object
+                    Dim en_tx_, testi_r As Object
+                    Dim largh_r As Object
+                    Dim posx_r, posy_r, dim_font, bac_col_ As Object
+                    Dim col_testo As Object
                     font_t_ = {New Font("arial", 12 * FontScale, FontStyle.Bold)}
                     dim_tx_ = {28}
                     en_tx_ = {
                         testo_dato1, testo_dato2, testo_dato3, testo_dato4, testo_risp1
                     }
-                    price_t_ = {1, 1, 1, 1, 1}
-                    pos_x_tx_ = {450, 450, 300, 300, 550}
+                    posx_t = {1, 1, 1, 1, 1}
+                    largh_t = {450, 450, 300, 300, 550}
                     pos_y_tx_ = {250, 280, 310, 340, 540}
                     bac_col_ = {Color.Yellow}
-                    ind_t_ = {Color.Black}
-                    p_t(dim_tx_, pos_x_tx_, en_tx_, price_t_, pos_y_tx_, bac_col_, ind_t_, font_t_)
+                    col_testo = {Color.Black}
+                    p_t(dim_tx_, largh_t, en_tx_, posx_t, pos_y_tx_, bac_col_, col_testo, font_t_)
                     Cards(3).Visible = False
                     Cards(4).Visible = False
-                    dim_fo_tx_ = {250}
+                    largh_r = {250}
                     dim_tx_ = {30}
-                    wi_tx_ = {1, 1, 1}
-                    pos_cx_tx_ = {419, 454, 489}
+                    posx_r = {1, 1, 1}
+                    posy_r = {419, 454, 489}
                     bac_col_ = {Color.White}
-                    font_fo_tx_ = {"", "", ""}
-                    len_tx_ = 14
-                    p_t2_7(dim_fo_tx_, dim_tx_, wi_tx_, pos_cx_tx_, bac_col_, font_fo_tx_, len_tx_)
-                    Dim pos_y_grid_tx_p, pos_x_tx_p As Object
-                    pos_y_grid_tx_p = {100}
+                    testi_r = {"", "", ""}
+                    dim_font = 14
+                    p_t2_7(largh_r, dim_tx_, posx_r, posy_r, bac_col_, testi_r, dim_font)
+                    Dim largh_l, posy_l As Object
+                    largh_l = {100}
                     dim_y_tx_p = {20}
-                    wi_p = {1, 1, 1}
-                    pos_x_tx_p = {230, 400, 520}
+                    posx_l = {1, 1, 1}
+                    posy_l = {230, 400, 520}
                     colore_t_p = {Color.LightCyan}
                     nome_tx_p = {"Data", "Operations", "Answers"}
-                    len_tx_ = 10
-                    p_l2_7(dim_y_tx_p, pos_y_grid_tx_p, wi_p, pos_x_tx_p, nome_tx_p, len_tx_, colore_t_p)
+                    dim_font = 10
+                    p_l2_7(dim_y_tx_p, largh_l, posx_l, posy_l, nome_tx_p, dim_font, colore_t_p)
                     att_niente()
                 End If
             ElseIf kk > 1 Then
