@@ -227,7 +227,7 @@ Module Lesson01
                                     LineBoxes(LoopIndex).BringToFront
                                 Next
                                 For LoopIndex = 1 To 4
-                                    t7_t(LoopIndex).BorderStyle = 0
+                                    t7_t(LoopIndex).BorderStyle = BorderStyle.None
                                 Next
                                 'att scrivi tab
                                 numeratore = Choose(ActiveStep, "2", "5", "7", "9", "7", "9", "1", "6")

@@ -123,7 +123,7 @@ Module Lesson22
                                 t8_t(LoopIndex).BringToFront()
                             Next
                             For LoopIndex = 1 To 4
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
                             ' The expected answers for cards 3 and 4 are the sum and the
                             ' subtracted number. Step 2: 24+8=32, so "32" and "8". Step 3:
@@ -172,7 +172,7 @@ Module Lesson22
                                 t8_t(LoopIndex).BringToFront()
                             Next
                             For LoopIndex = 1 To 4
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
                             ' Row 2 of the grid holds 2,3,8,+ in columns 2 to 5, and row 3 holds
                             ' 1,2,5,= below it. Together they lay out 238+125 for column addition
@@ -261,7 +261,7 @@ Module Lesson22
                                 t8_t(LoopIndex).BringToFront()
                             Next
                             For LoopIndex = 1 To 4
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
                             Dim ops As Object = Nothing
                             If ActiveStep = 1 Then ops = {"6+5=11", "11-5=6"}
@@ -274,7 +274,7 @@ Module Lesson22
                                 t8_t(LoopIndex).BringToFront()
                             Next
                             For LoopIndex = 5 To 6
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
                             ' a1 and a3 are the same because the number added is the one
                             ' subtracted again. Step 1: 6+5=11 and 11-5=6, so cards 2, 3 and 4
@@ -331,7 +331,7 @@ Module Lesson22
                                 t8_t(LoopIndex).BringToFront()
                             Next
                             For LoopIndex = 1 To 4
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
                             ' Cards 5 and 6 start empty and receive the pupil's two operations.
                             p_t8({40}, {180}, {"", ""}, calc_posx(105, 200, 1, 2), calc_posy(450, 38, 1, 2), {color.yellow}, {color.black}, {New Font("arial", 18 * FontScale, FontStyle.Bold)})
@@ -339,7 +339,7 @@ Module Lesson22
                                 t8_t(LoopIndex).BringToFront()
                             Next
                             For LoopIndex = 5 To 6
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
                             ' Each expected answer is a whole operation as text, addition in card
                             ' 5 and subtraction in card 6. Step 2 expects "135+123=258" and

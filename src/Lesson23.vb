@@ -19,7 +19,7 @@ Module Lesson23
                             p_tab_t4(109, 184, 5, 5, 80, 35, Color.Yellow, {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}, Color.Red, {New Font("arial", 18 * FontScale, FontStyle.Bold)})
 
                             For LoopIndex = 1 To 25
-                                t4_t(LoopIndex).textalign = 2
+                                t4_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
 
                             ' Expected answers in row-major order, with cell = row header + column
@@ -66,7 +66,7 @@ Module Lesson23
                             Next
 
                             For LoopIndex = 1 To 1
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
 
                             ' One zero cell was found in step 2, so the expected count is "1".
@@ -168,7 +168,7 @@ Module Lesson23
                             p_tab_t4(109, 184, 5, 5, 80, 35, Color.Yellow, {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}, Color.Red, {New Font("arial", 18 * FontScale, FontStyle.Bold)})
 
                             For LoopIndex = 1 To 25
-                                t4_t(LoopIndex).textalign = 2
+                                t4_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
 
                             ' Expected answers in row-major order, with cell = row header minus
@@ -210,7 +210,7 @@ Module Lesson23
                             Next
 
                             For LoopIndex = 1 To 1
-                                t8_t(LoopIndex).textalign = 2
+                                t8_t(LoopIndex).TextAlign = HorizontalAlignment.Center
                             Next
 
                             ' Five zeros on the diagonal, matching the five boxes clicked in step
