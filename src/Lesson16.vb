@@ -73,13 +73,13 @@ Module Lesson16
                                 Dim st1 As String = "Complete the data section by writing the number related to that item and the corresponding unit symbol."
                                 p_cons3(st1, spieg_scrivi, 2)
                                 'TIPO_4
-                                Dim xm() As Integer = {1, 2, 3}
-                                Dim myString(2) As String
+                                Dim posizioni() As Integer = {1, 2, 3}
+                                Dim risposte(2) As String
                                 ' Accepted values, in the order of the labels: opening 3 m, length
                                 ' 30 m, width 20 m. Each carries its unit symbol, as the
                                 ' instruction asks.
-                                myString(0) = "3m" : myString(1) = "30m" : myString(2) = "20m"
-                                att_scrivi_tab_t_3(myString, xm, Cards, True)
+                                risposte(0) = "3m" : risposte(1) = "30m" : risposte(2) = "20m"
+                                att_scrivi_tab_t_3(risposte, posizioni, Cards, True)
                             Case ""
 
                         End Select
@@ -100,18 +100,18 @@ Module Lesson16
                             Case "inizio"
                                 Dim st1 As String = "Write the first operation with its result on the white card and then press 'Enter'." : p_cons1(st1)
                                 'TIPO rs12s b_rtb6x ut9s c_lab6x a_1a  e_5 j_1 d_3 
-                                Dim myString(5) As String
+                                Dim risposte(5) As String
                                 ' Perimeter of the 30 m by 20 m garden: 30+30+20+20 = 100. Every
                                 ' order of the four sides is accepted. Two 30s and two 20s give
                                 ' 4!/(2!·2!) = 6 arrangements, all listed here.
-                                myString(0) = "30+30+20+20=100"
-                                myString(1) = "30+20+30+20=100"
-                                myString(2) = "30+20+20+30=100"
-                                myString(3) = "20+20+30+30=100"
-                                myString(4) = "20+30+20+30=100"
-                                myString(5) = "20+30+30+20=100"
+                                risposte(0) = "30+30+20+20=100"
+                                risposte(1) = "30+20+30+20=100"
+                                risposte(2) = "30+20+20+30=100"
+                                risposte(3) = "20+20+30+30=100"
+                                risposte(4) = "20+30+20+30=100"
+                                risposte(5) = "20+30+30+20=100"
                                 '^^^^^^^^^^^^CL_TROPPO LUNGO 
-                                att_scrivi_etich_mult_t2_3(myString, 1, True)
+                                att_scrivi_etich_mult_t2_3(risposte, 1, True)
                         End Select
                     Case Is > 1
                         att_scrivi_etich_mult_t2_3(0, 0, 0)
@@ -124,12 +124,12 @@ Module Lesson16
                             Case "inizio"
                                 Dim st As String = "Write the second operation with its result in the second white box and then press 'Enter'." : Dim st1 As String = "" : p_cons3(st, st1, 3)
 
-                                Dim myString(1) As String
+                                Dim risposte(1) As String
                                 ' 100 − 3 = 97 m of mesh, the perimeter less the 3 m opening.
                                 ' Subtraction has one valid order, so only this form is accepted.
                                 ' The 2 targets the second white box, as the instruction says.
-                                myString(0) = "100-3=97" : myString(1) = "100-3=97"
-                                att_scrivi_etich_mult_t2_3(myString, 2, True)
+                                risposte(0) = "100-3=97" : risposte(1) = "100-3=97"
+                                att_scrivi_etich_mult_t2_3(risposte, 2, True)
 
                             Case ""
                         End Select
@@ -261,11 +261,11 @@ Module Lesson16
                                 Dim st1 As String = "Complete the data section by writing the number related to that item."
                                 p_cons3(st1, spieg_scrivi, 2)
                                 'TIPO_4
-                                Dim xm() As Integer = {1, 2, 3}
-                                Dim myString(1) As String
+                                Dim posizioni() As Integer = {1, 2, 3}
+                                Dim risposte(1) As String
                                 ' Opening 8.5 m and side 76 m, in the order of the labels.
-                                myString(0) = "8.5m" : myString(1) = "76m"
-                                att_scrivi_tab_ucase_t_3(myString, xm, Cards, True)
+                                risposte(0) = "8.5m" : risposte(1) = "76m"
+                                att_scrivi_tab_ucase_t_3(risposte, posizioni, Cards, True)
                             Case ""
 
                         End Select
@@ -286,27 +286,27 @@ Module Lesson16
                                 ' FontScale, larger than the 12 used for the labels.
                                 MainForm.porta_cons.Font = New Font("arial", 14 * FontScale, FontStyle.Bold)
                                 p_cons1(st)
-                                Dim myString(3) As String
+                                Dim risposte(3) As String
                                 ' Perimeter of the square of side 76 m. Both factor orders are
                                 ' accepted, each with or without a trailing "=", because the
                                 ' instruction asks for the operation without its result.
-                                myString(0) = "76x4="
-                                myString(1) = "76x4"
-                                myString(2) = "4x76="
-                                myString(3) = "4x76"
+                                risposte(0) = "76x4="
+                                risposte(1) = "76x4"
+                                risposte(2) = "4x76="
+                                risposte(3) = "4x76"
 
-                                att_scrivi_etich_mult_t2_3(myString, 1, True)
+                                att_scrivi_etich_mult_t2_3(risposte, 1, True)
                         End Select
                     Case Is > 1
                         ' Must stay identical to the list in the "inizio" branch, with the same
                         ' four accepted forms.
-                        Dim myString(3) As String
-                        myString(0) = "76x4="
-                        myString(1) = "76x4"
-                        myString(2) = "4x76="
-                        myString(3) = "4x76"
+                        Dim risposte(3) As String
+                        risposte(0) = "76x4="
+                        risposte(1) = "76x4"
+                        risposte(2) = "4x76="
+                        risposte(3) = "4x76"
 
-                        att_scrivi_etich_mult_t2_3(myString, 1, True)
+                        att_scrivi_etich_mult_t2_3(risposte, 1, True)
                 End Select
             Case 4
                 Select Case sotto_es
@@ -379,14 +379,14 @@ Module Lesson16
 
 
                                 'tipo scrivo3_4 a_5 c_lab6x d_3  j_1 c_3 
-                                Dim myString(1) As String
+                                Dim risposte(1) As String
                                 ' 304 − 8.5 takes the opening off the perimeter. The result,
                                 ' 295.5, is worked on the grid in step 6.
-                                myString(0) = "304-8.5"
-                                myString(1) = "304-8.5="
+                                risposte(0) = "304-8.5"
+                                risposte(1) = "304-8.5="
 
                                 Dim st As String = "Write the second operation in the second white box without the result and then press 'Enter'." : Dim st1 As String = "" : p_cons3(st, st1, 3)
-                                att_scrivi_etich_mult_t2_3(myString, 2, True)
+                                att_scrivi_etich_mult_t2_3(risposte, 2, True)
 
                         End Select
                     Case Is > 1
