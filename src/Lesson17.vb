@@ -103,12 +103,12 @@ Module Lesson17
                             prep_cons.p_cons1(sistr)
                             ' The base is turned into metres before summing: 40 dm = 4 m. The
                             ' second argument is the white box number.
-                            Dim xx() = {"40dm=4m", "40dm=4m"}
-                            attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 1, True)
+                            Dim risposte() = {"40dm=4m", "40dm=4m"}
+                            attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 1, True)
                         End If
                     Case Is > 1
-                        Dim xx() = {"40dm=4m", "40dm=4m"}
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 1, True)
+                        Dim risposte() = {"40dm=4m", "40dm=4m"}
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 1, True)
                 End Select
             Case 4
                 Select Case sotto_es
@@ -118,12 +118,12 @@ Module Lesson17
                             prep_cons.p_cons1(sistr)
                             ' Perimeter with two 3 m sides. Every order of the addends is
                             ' accepted, and all give 10.
-                            Dim xx() = {"4+3+3=10", "3+4+3=10", "3+3+4=10"}
-                            attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 2, True)
+                            Dim risposte() = {"4+3+3=10", "3+4+3=10", "3+3+4=10"}
+                            attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 2, True)
                         End If
                     Case Is > 1
-                        Dim xx() = {"4+3+3=10", "3+4+3=10", "3+3+4=10"}
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 2, True)
+                        Dim risposte() = {"4+3+3=10", "3+4+3=10", "3+3+4=10"}
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 2, True)
                 End Select
             Case 5
                 Select Case sotto_es
@@ -133,12 +133,12 @@ Module Lesson17
                             prep_cons.p_cons1(sistr)
                             ' 24 euros per metre times 10 m = 240; both factor orders are
                             ' accepted.
-                            Dim xx() = {"24x10=240", "10x24=240"}
-                            attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 3, True)
+                            Dim risposte() = {"24x10=240", "10x24=240"}
+                            attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 3, True)
                         End If
                     Case Is > 1
-                        Dim xx() = {"24x10=240", "10x24=240"}
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 3, True)
+                        Dim risposte() = {"24x10=240", "10x24=240"}
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 3, True)
                 End Select
             Case 6
                 Select Case sotto_es
@@ -148,16 +148,16 @@ Module Lesson17
                             'prepara la spiegazione scrivi
                             prep_cons.p_cons3(sistr, spieg_scrivi_etich_mezzo_t, 1)
                             '-----------------------------------------------
-                            Dim xx As String = "10"
+                            Dim risposta As String = "10"
                             Dim y As String = " meters of fencing will be needed."
                             ' 10 is the perimeter from step 4, written into the first answer
                             ' sentence.
-                            vecchie.att_scrivi_etich_mezzo_t(xx, Cards(4), y, 7, True)
+                            vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(4), y, 7, True)
                         End If
                     Case Is > 1
-                        Dim xx As String = "10"
+                        Dim risposta As String = "10"
                         Dim y As String = " meters of fencing will be needed."
-                        vecchie.att_scrivi_etich_mezzo_t(xx, Cards(4), y, 7, True)
+                        vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(4), y, 7, True)
                 End Select
             Case 7
                 Select Case sotto_es
@@ -167,16 +167,16 @@ Module Lesson17
                             'prepara la spiegazione scrivi
                             prep_cons.p_cons3(sistr, spieg_scrivi_etich_mezzo_t, 1)
                             '-----------------------------------------------
-                            Dim xx As String = "240"
+                            Dim risposta As String = "240"
                             Dim y As String = " euros will be spent."
                             ' 240 is the cost from step 5, written into the second answer
                             ' sentence.
-                            vecchie.att_scrivi_etich_mezzo_t(xx, Cards(5), y, 7, True)
+                            vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(5), y, 7, True)
                         End If
                     Case Is > 1
-                        Dim xx As String = "240"
+                        Dim risposta As String = "240"
                         Dim y As String = " euros will be spent."
-                        vecchie.att_scrivi_etich_mezzo_t(xx, Cards(5), y, 7, True)
+                        vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(5), y, 7, True)
                 End Select
             Case 8
                 Select Case sotto_es
@@ -278,12 +278,12 @@ Module Lesson17
                             Dim sistr As String = "Write the first operation (find the perimeter) with the result on the white card, and then press 'Enter'."
                             prep_cons.p_cons1(sistr)
                             ' 7 x 5 = 35 is the full perimeter; only this order is listed.
-                            Dim xx() = {"7x5=35", "7x5=35"}
-                            attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 1, True)
+                            Dim risposte() = {"7x5=35", "7x5=35"}
+                            attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 1, True)
                         End If
                     Case Is > 1
-                        Dim xx() = {"7x5=35", "7x5=35"}
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 1, True)
+                        Dim risposte() = {"7x5=35", "7x5=35"}
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 1, True)
                 End Select
             Case 4
                 Select Case sotto_es
@@ -292,12 +292,12 @@ Module Lesson17
                             Dim sistr As String = "Write the second operation with its result in the second white box and then press 'Enter'."
                             prep_cons.p_cons3(sistr, "", 3)
                             ' The opening is left unfenced: 35 - 2 = 33 m of mesh.
-                            Dim xx() = {"35-2=33", "35-2=33"}
-                            attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 2, True)
+                            Dim risposte() = {"35-2=33", "35-2=33"}
+                            attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 2, True)
                         End If
                     Case Is > 1
-                        Dim xx() = {"35-2=33", "35-2=33"}
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 2, True)
+                        Dim risposte() = {"35-2=33", "35-2=33"}
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 2, True)
                 End Select
             Case 5
                 Select Case sotto_es
@@ -307,12 +307,12 @@ Module Lesson17
                             prep_cons.p_cons3(sistr, "", 3)
                             ' The product is left out here because 211.2 is worked on the grid in
                             ' step 6.
-                            Dim xx() = {"6.4x33", "6.4x33=", "33x6.4", "33x6.4="} 'crea i gruppi e nasconde le etichette solo sui primi due gruppi
-                            attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 3, True)
+                            Dim risposte() = {"6.4x33", "6.4x33=", "33x6.4", "33x6.4="} 'crea i gruppi e nasconde le etichette solo sui primi due gruppi
+                            attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 3, True)
                         End If
                     Case Is > 1
-                        Dim xx() = {"6.4x33", "6.4x33=", "33x6.4", "33x6.4="} 'crea i gruppi e nasconde le etichette solo sui primi due gruppi
-                        attiva_scrivi.att_scrivi_etich_mult_t2_3(xx, 3, True)
+                        Dim risposte() = {"6.4x33", "6.4x33=", "33x6.4", "33x6.4="} 'crea i gruppi e nasconde le etichette solo sui primi due gruppi
+                        attiva_scrivi.att_scrivi_etich_mult_t2_3(risposte, 3, True)
                 End Select
             Case 6
                 Select Case sotto_es
@@ -385,14 +385,14 @@ Module Lesson17
                             ' The third operation, typed without result in step 5, is completed
                             ' here with the grid's product.
                             AnswerBoxes(3).Text = "6.4 x 33 = 211.2"
-                            Dim xx As String = "33"
+                            Dim risposta As String = "33"
                             Dim y As String = " meters of mesh."
-                            vecchie.att_scrivi_etich_mezzo_t(xx, Cards(4), y, 7, True)
+                            vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(4), y, 7, True)
                         End If
                     Case Is > 1
-                        Dim xx As String = "33"
+                        Dim risposta As String = "33"
                         Dim y As String = " meters of mesh."
-                        vecchie.att_scrivi_etich_mezzo_t(xx, Cards(4), y, 7, True)
+                        vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(4), y, 7, True)
                 End Select
             Case 8
                 Select Case sotto_es
@@ -403,14 +403,14 @@ Module Lesson17
                             Dim enuncspie As String = spieg_scrivi_etich_mezzo_t
                             prep_cons.p_cons3(sistr, enuncspie, 1)
                             '-----------------------------------------------
-                            Dim xx As String = "211.2"
+                            Dim risposta As String = "211.2"
                             Dim y As String = " euros."
-                            vecchie.att_scrivi_etich_mezzo_t(xx, Cards(5), y, 7, True)
+                            vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(5), y, 7, True)
                         End If
                     Case Is > 1
-                        Dim xx As String = "211.2"
+                        Dim risposta As String = "211.2"
                         Dim y As String = " euros."
-                        vecchie.att_scrivi_etich_mezzo_t(xx, Cards(5), y, 7, True)
+                        vecchie.att_scrivi_etich_mezzo_t(risposta, Cards(5), y, 7, True)
                 End Select
             Case 9
                 Select Case sotto_es
